@@ -1,0 +1,964 @@
+Partial Class frmGastos
+    Inherits System.Windows.Forms.Form
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim DataGridViewCellStyle1 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle2 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle3 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle4 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle5 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle6 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmGastos))
+        Me.fr_menu = New System.Windows.Forms.Panel()
+        Me.grid_gastos = New System.Windows.Forms.DataGridView()
+        Me.txt_importegasto = New System.Windows.Forms.TextBox()
+        Me.Label18 = New System.Windows.Forms.Label()
+        Me.txt_conceptogasto = New System.Windows.Forms.TextBox()
+        Me.Label17 = New System.Windows.Forms.Label()
+        Me.panelEmpleados = New PanelTactil2017.PanelTactil()
+        Me.lblTitulo = New System.Windows.Forms.Label()
+        Me.cmd_Salir = New System.Windows.Forms.Button()
+        Me.cmd_Aceptar = New System.Windows.Forms.Button()
+        Me.lblNomEmpleado = New System.Windows.Forms.Label()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.txtPW = New System.Windows.Forms.TextBox()
+        Me.Label19 = New System.Windows.Forms.Label()
+        Me.PanelTeclado = New System.Windows.Forms.Panel()
+        Me.Button23 = New System.Windows.Forms.Button()
+        Me.bt_8 = New System.Windows.Forms.Button()
+        Me.Button24 = New System.Windows.Forms.Button()
+        Me.bt_9 = New System.Windows.Forms.Button()
+        Me.Button25 = New System.Windows.Forms.Button()
+        Me.bt_6 = New System.Windows.Forms.Button()
+        Me.Button26 = New System.Windows.Forms.Button()
+        Me.bt_5 = New System.Windows.Forms.Button()
+        Me.Button27 = New System.Windows.Forms.Button()
+        Me.bt_4 = New System.Windows.Forms.Button()
+        Me.Button28 = New System.Windows.Forms.Button()
+        Me.bt_1 = New System.Windows.Forms.Button()
+        Me.Button29 = New System.Windows.Forms.Button()
+        Me.bt_2 = New System.Windows.Forms.Button()
+        Me.Button30 = New System.Windows.Forms.Button()
+        Me.bt_3 = New System.Windows.Forms.Button()
+        Me.Button31 = New System.Windows.Forms.Button()
+        Me.bt_7 = New System.Windows.Forms.Button()
+        Me.Button32 = New System.Windows.Forms.Button()
+        Me.bt_0 = New System.Windows.Forms.Button()
+        Me.Button33 = New System.Windows.Forms.Button()
+        Me.bt_ce = New System.Windows.Forms.Button()
+        Me.Button12 = New System.Windows.Forms.Button()
+        Me.Button11 = New System.Windows.Forms.Button()
+        Me.Button13 = New System.Windows.Forms.Button()
+        Me.Button10 = New System.Windows.Forms.Button()
+        Me.Button14 = New System.Windows.Forms.Button()
+        Me.Button9 = New System.Windows.Forms.Button()
+        Me.Button15 = New System.Windows.Forms.Button()
+        Me.Button8 = New System.Windows.Forms.Button()
+        Me.Button16 = New System.Windows.Forms.Button()
+        Me.Button7 = New System.Windows.Forms.Button()
+        Me.Button17 = New System.Windows.Forms.Button()
+        Me.Button6 = New System.Windows.Forms.Button()
+        Me.Button18 = New System.Windows.Forms.Button()
+        Me.Button5 = New System.Windows.Forms.Button()
+        Me.Button19 = New System.Windows.Forms.Button()
+        Me.Button2 = New System.Windows.Forms.Button()
+        Me.Button20 = New System.Windows.Forms.Button()
+        Me.Button21 = New System.Windows.Forms.Button()
+        Me.Button22 = New System.Windows.Forms.Button()
+        Me.Button34 = New System.Windows.Forms.Button()
+        Me.Button35 = New System.Windows.Forms.Button()
+        Me.Button36 = New System.Windows.Forms.Button()
+        Me.tmrIdiomas = New System.Windows.Forms.Timer(Me.components)
+        Me.codigo = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.motivo = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Fecha = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Importe = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.NombreEmpleado = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.borrar = New System.Windows.Forms.DataGridViewImageColumn()
+        Me.fr_menu.SuspendLayout()
+        CType(Me.grid_gastos, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.PanelTeclado.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'fr_menu
+        '
+        Me.fr_menu.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.fr_menu.Controls.Add(Me.grid_gastos)
+        Me.fr_menu.Controls.Add(Me.txt_importegasto)
+        Me.fr_menu.Controls.Add(Me.Label18)
+        Me.fr_menu.Controls.Add(Me.txt_conceptogasto)
+        Me.fr_menu.Controls.Add(Me.Label17)
+        Me.fr_menu.Controls.Add(Me.panelEmpleados)
+        Me.fr_menu.Controls.Add(Me.lblTitulo)
+        Me.fr_menu.Controls.Add(Me.cmd_Salir)
+        Me.fr_menu.Controls.Add(Me.cmd_Aceptar)
+        Me.fr_menu.Controls.Add(Me.lblNomEmpleado)
+        Me.fr_menu.Controls.Add(Me.Label1)
+        Me.fr_menu.Controls.Add(Me.txtPW)
+        Me.fr_menu.Controls.Add(Me.Label19)
+        Me.fr_menu.Location = New System.Drawing.Point(-4, 1)
+        Me.fr_menu.Name = "fr_menu"
+        Me.fr_menu.Padding = New System.Windows.Forms.Padding(10)
+        Me.fr_menu.Size = New System.Drawing.Size(1024, 526)
+        Me.fr_menu.TabIndex = 365
+        '
+        'grid_gastos
+        '
+        Me.grid_gastos.AllowUserToAddRows = False
+        Me.grid_gastos.AllowUserToDeleteRows = False
+        Me.grid_gastos.AllowUserToResizeColumns = False
+        Me.grid_gastos.AllowUserToResizeRows = False
+        Me.grid_gastos.BackgroundColor = System.Drawing.Color.White
+        Me.grid_gastos.BorderStyle = System.Windows.Forms.BorderStyle.None
+        DataGridViewCellStyle1.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
+        DataGridViewCellStyle1.BackColor = System.Drawing.SystemColors.Control
+        DataGridViewCellStyle1.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        DataGridViewCellStyle1.ForeColor = System.Drawing.SystemColors.WindowText
+        DataGridViewCellStyle1.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle1.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        DataGridViewCellStyle1.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.grid_gastos.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle1
+        Me.grid_gastos.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.grid_gastos.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.codigo, Me.motivo, Me.Fecha, Me.Importe, Me.NombreEmpleado, Me.borrar})
+        DataGridViewCellStyle2.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        DataGridViewCellStyle2.BackColor = System.Drawing.SystemColors.Window
+        DataGridViewCellStyle2.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        DataGridViewCellStyle2.ForeColor = System.Drawing.SystemColors.ControlText
+        DataGridViewCellStyle2.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle2.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        DataGridViewCellStyle2.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
+        Me.grid_gastos.DefaultCellStyle = DataGridViewCellStyle2
+        Me.grid_gastos.Location = New System.Drawing.Point(517, 64)
+        Me.grid_gastos.MultiSelect = False
+        Me.grid_gastos.Name = "grid_gastos"
+        Me.grid_gastos.ReadOnly = True
+        Me.grid_gastos.RowHeadersVisible = False
+        Me.grid_gastos.RowHeadersWidthSizeMode = System.Windows.Forms.DataGridViewRowHeadersWidthSizeMode.DisableResizing
+        Me.grid_gastos.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
+        Me.grid_gastos.Size = New System.Drawing.Size(483, 448)
+        Me.grid_gastos.TabIndex = 269
+        '
+        'txt_importegasto
+        '
+        Me.txt_importegasto.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.txt_importegasto.Font = New System.Drawing.Font("Microsoft Sans Serif", 27.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txt_importegasto.Location = New System.Drawing.Point(204, 362)
+        Me.txt_importegasto.Name = "txt_importegasto"
+        Me.txt_importegasto.Size = New System.Drawing.Size(155, 45)
+        Me.txt_importegasto.TabIndex = 2
+        '
+        'Label18
+        '
+        Me.Label18.AutoSize = True
+        Me.Label18.BackColor = System.Drawing.Color.Transparent
+        Me.Label18.Font = New System.Drawing.Font("Microsoft Sans Serif", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label18.Location = New System.Drawing.Point(18, 368)
+        Me.Label18.Name = "Label18"
+        Me.Label18.Size = New System.Drawing.Size(68, 18)
+        Me.Label18.TabIndex = 266
+        Me.Label18.Text = "Importe"
+        '
+        'txt_conceptogasto
+        '
+        Me.txt_conceptogasto.BackColor = System.Drawing.Color.White
+        Me.txt_conceptogasto.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.txt_conceptogasto.Font = New System.Drawing.Font("Microsoft Sans Serif", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txt_conceptogasto.Location = New System.Drawing.Point(204, 317)
+        Me.txt_conceptogasto.Name = "txt_conceptogasto"
+        Me.txt_conceptogasto.Size = New System.Drawing.Size(305, 19)
+        Me.txt_conceptogasto.TabIndex = 1
+        '
+        'Label17
+        '
+        Me.Label17.AutoSize = True
+        Me.Label17.BackColor = System.Drawing.Color.Transparent
+        Me.Label17.Font = New System.Drawing.Font("Microsoft Sans Serif", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label17.Location = New System.Drawing.Point(18, 317)
+        Me.Label17.Name = "Label17"
+        Me.Label17.Size = New System.Drawing.Size(153, 18)
+        Me.Label17.TabIndex = 264
+        Me.Label17.Text = "Motivo del Gasto"
+        '
+        'panelEmpleados
+        '
+        Me.panelEmpleados.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.panelEmpleados.ColorActivado = True
+        Me.panelEmpleados.ColorFondoPanel = System.Drawing.SystemColors.ButtonFace
+        Me.panelEmpleados.ColorLabelAccionPanel = System.Drawing.Color.White
+        Me.panelEmpleados.ColorVisible = False
+        Me.panelEmpleados.FlechaDerVisible = True
+        Me.panelEmpleados.FlechaIzqVisible = True
+        Me.panelEmpleados.Location = New System.Drawing.Point(18, 64)
+        Me.panelEmpleados.MovimientoActivado = False
+        Me.panelEmpleados.MovimientoVisible = False
+        Me.panelEmpleados.Name = "panelEmpleados"
+        Me.panelEmpleados.NumColumnasPanelInterno = 5
+        Me.panelEmpleados.NumFilasPanelInterno = 1
+        Me.panelEmpleados.Size = New System.Drawing.Size(489, 127)
+        Me.panelEmpleados.TabIndex = 31
+        '
+        'lblTitulo
+        '
+        Me.lblTitulo.BackColor = System.Drawing.Color.Transparent
+        Me.lblTitulo.Font = New System.Drawing.Font("Microsoft Sans Serif", 18.0!, System.Drawing.FontStyle.Bold)
+        Me.lblTitulo.ForeColor = System.Drawing.Color.Black
+        Me.lblTitulo.ImeMode = System.Windows.Forms.ImeMode.NoControl
+        Me.lblTitulo.Location = New System.Drawing.Point(221, 10)
+        Me.lblTitulo.Name = "lblTitulo"
+        Me.lblTitulo.Size = New System.Drawing.Size(575, 33)
+        Me.lblTitulo.TabIndex = 30
+        Me.lblTitulo.Text = "Seleccion de Conceptos de Gasto"
+        Me.lblTitulo.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        '
+        'cmd_Salir
+        '
+        Me.cmd_Salir.BackColor = System.Drawing.Color.Yellow
+        Me.cmd_Salir.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.cmd_Salir.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmd_Salir.Image = CType(resources.GetObject("cmd_Salir.Image"), System.Drawing.Image)
+        Me.cmd_Salir.ImeMode = System.Windows.Forms.ImeMode.NoControl
+        Me.cmd_Salir.Location = New System.Drawing.Point(271, 442)
+        Me.cmd_Salir.Name = "cmd_Salir"
+        Me.cmd_Salir.Size = New System.Drawing.Size(200, 70)
+        Me.cmd_Salir.TabIndex = 28
+        Me.cmd_Salir.Text = "Salir" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10)
+        Me.cmd_Salir.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.cmd_Salir.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText
+        Me.cmd_Salir.UseVisualStyleBackColor = False
+        '
+        'cmd_Aceptar
+        '
+        Me.cmd_Aceptar.BackColor = System.Drawing.Color.White
+        Me.cmd_Aceptar.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.cmd_Aceptar.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmd_Aceptar.Image = CType(resources.GetObject("cmd_Aceptar.Image"), System.Drawing.Image)
+        Me.cmd_Aceptar.ImeMode = System.Windows.Forms.ImeMode.NoControl
+        Me.cmd_Aceptar.Location = New System.Drawing.Point(70, 442)
+        Me.cmd_Aceptar.Name = "cmd_Aceptar"
+        Me.cmd_Aceptar.Size = New System.Drawing.Size(200, 70)
+        Me.cmd_Aceptar.TabIndex = 29
+        Me.cmd_Aceptar.Text = "Aceptar" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10)
+        Me.cmd_Aceptar.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.cmd_Aceptar.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText
+        Me.cmd_Aceptar.UseVisualStyleBackColor = False
+        '
+        'lblNomEmpleado
+        '
+        Me.lblNomEmpleado.BackColor = System.Drawing.Color.Transparent
+        Me.lblNomEmpleado.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblNomEmpleado.ForeColor = System.Drawing.Color.Maroon
+        Me.lblNomEmpleado.Location = New System.Drawing.Point(18, 202)
+        Me.lblNomEmpleado.Name = "lblNomEmpleado"
+        Me.lblNomEmpleado.Size = New System.Drawing.Size(489, 32)
+        Me.lblNomEmpleado.TabIndex = 26
+        Me.lblNomEmpleado.Tag = ""
+        Me.lblNomEmpleado.Text = "-----"
+        Me.lblNomEmpleado.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.BackColor = System.Drawing.Color.Transparent
+        Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.Location = New System.Drawing.Point(18, 255)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(135, 18)
+        Me.Label1.TabIndex = 24
+        Me.Label1.Text = "Clave Empleado"
+        Me.Label1.Visible = False
+        '
+        'txtPW
+        '
+        Me.txtPW.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.txtPW.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtPW.Location = New System.Drawing.Point(204, 247)
+        Me.txtPW.Name = "txtPW"
+        Me.txtPW.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
+        Me.txtPW.Size = New System.Drawing.Size(196, 26)
+        Me.txtPW.TabIndex = 23
+        Me.txtPW.Visible = False
+        '
+        'Label19
+        '
+        Me.Label19.BackColor = System.Drawing.Color.Transparent
+        Me.Label19.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label19.Location = New System.Drawing.Point(517, 46)
+        Me.Label19.Name = "Label19"
+        Me.Label19.Size = New System.Drawing.Size(483, 16)
+        Me.Label19.TabIndex = 270
+        Me.Label19.Text = "Últimos Gastos"
+        Me.Label19.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        '
+        'PanelTeclado
+        '
+        Me.PanelTeclado.Controls.Add(Me.Button23)
+        Me.PanelTeclado.Controls.Add(Me.bt_8)
+        Me.PanelTeclado.Controls.Add(Me.Button24)
+        Me.PanelTeclado.Controls.Add(Me.bt_9)
+        Me.PanelTeclado.Controls.Add(Me.Button25)
+        Me.PanelTeclado.Controls.Add(Me.bt_6)
+        Me.PanelTeclado.Controls.Add(Me.Button26)
+        Me.PanelTeclado.Controls.Add(Me.bt_5)
+        Me.PanelTeclado.Controls.Add(Me.Button27)
+        Me.PanelTeclado.Controls.Add(Me.bt_4)
+        Me.PanelTeclado.Controls.Add(Me.Button28)
+        Me.PanelTeclado.Controls.Add(Me.bt_1)
+        Me.PanelTeclado.Controls.Add(Me.Button29)
+        Me.PanelTeclado.Controls.Add(Me.bt_2)
+        Me.PanelTeclado.Controls.Add(Me.Button30)
+        Me.PanelTeclado.Controls.Add(Me.bt_3)
+        Me.PanelTeclado.Controls.Add(Me.Button31)
+        Me.PanelTeclado.Controls.Add(Me.bt_7)
+        Me.PanelTeclado.Controls.Add(Me.Button32)
+        Me.PanelTeclado.Controls.Add(Me.bt_0)
+        Me.PanelTeclado.Controls.Add(Me.Button33)
+        Me.PanelTeclado.Controls.Add(Me.bt_ce)
+        Me.PanelTeclado.Controls.Add(Me.Button12)
+        Me.PanelTeclado.Controls.Add(Me.Button11)
+        Me.PanelTeclado.Controls.Add(Me.Button13)
+        Me.PanelTeclado.Controls.Add(Me.Button10)
+        Me.PanelTeclado.Controls.Add(Me.Button14)
+        Me.PanelTeclado.Controls.Add(Me.Button9)
+        Me.PanelTeclado.Controls.Add(Me.Button15)
+        Me.PanelTeclado.Controls.Add(Me.Button8)
+        Me.PanelTeclado.Controls.Add(Me.Button16)
+        Me.PanelTeclado.Controls.Add(Me.Button7)
+        Me.PanelTeclado.Controls.Add(Me.Button17)
+        Me.PanelTeclado.Controls.Add(Me.Button6)
+        Me.PanelTeclado.Controls.Add(Me.Button18)
+        Me.PanelTeclado.Controls.Add(Me.Button5)
+        Me.PanelTeclado.Controls.Add(Me.Button19)
+        Me.PanelTeclado.Controls.Add(Me.Button2)
+        Me.PanelTeclado.Controls.Add(Me.Button20)
+        Me.PanelTeclado.Controls.Add(Me.Button21)
+        Me.PanelTeclado.Controls.Add(Me.Button22)
+        Me.PanelTeclado.Controls.Add(Me.Button34)
+        Me.PanelTeclado.Controls.Add(Me.Button35)
+        Me.PanelTeclado.Controls.Add(Me.Button36)
+        Me.PanelTeclado.Location = New System.Drawing.Point(-1, 528)
+        Me.PanelTeclado.Name = "PanelTeclado"
+        Me.PanelTeclado.Size = New System.Drawing.Size(1024, 213)
+        Me.PanelTeclado.TabIndex = 364
+        '
+        'Button23
+        '
+        Me.Button23.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button23.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button23.Location = New System.Drawing.Point(216, 73)
+        Me.Button23.Name = "Button23"
+        Me.Button23.Size = New System.Drawing.Size(60, 60)
+        Me.Button23.TabIndex = 306
+        Me.Button23.Tag = "R"
+        Me.Button23.Text = "R"
+        Me.Button23.UseVisualStyleBackColor = True
+        '
+        'bt_8
+        '
+        Me.bt_8.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.bt_8.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.bt_8.Image = CType(resources.GetObject("bt_8.Image"), System.Drawing.Image)
+        Me.bt_8.Location = New System.Drawing.Point(822, 14)
+        Me.bt_8.Name = "bt_8"
+        Me.bt_8.Size = New System.Drawing.Size(60, 60)
+        Me.bt_8.TabIndex = 263
+        Me.bt_8.Tag = "ARRIBA"
+        Me.bt_8.UseVisualStyleBackColor = True
+        '
+        'Button24
+        '
+        Me.Button24.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button24.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button24.Location = New System.Drawing.Point(214, 132)
+        Me.Button24.Name = "Button24"
+        Me.Button24.Size = New System.Drawing.Size(60, 60)
+        Me.Button24.TabIndex = 305
+        Me.Button24.Tag = "L"
+        Me.Button24.Text = "L"
+        Me.Button24.UseVisualStyleBackColor = True
+        '
+        'bt_9
+        '
+        Me.bt_9.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.bt_9.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.bt_9.Image = CType(resources.GetObject("bt_9.Image"), System.Drawing.Image)
+        Me.bt_9.Location = New System.Drawing.Point(881, 14)
+        Me.bt_9.Name = "bt_9"
+        Me.bt_9.Size = New System.Drawing.Size(60, 60)
+        Me.bt_9.TabIndex = 264
+        Me.bt_9.Tag = "REPAG"
+        Me.bt_9.UseVisualStyleBackColor = True
+        '
+        'Button25
+        '
+        Me.Button25.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button25.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button25.Location = New System.Drawing.Point(22, 14)
+        Me.Button25.Name = "Button25"
+        Me.Button25.Size = New System.Drawing.Size(60, 60)
+        Me.Button25.TabIndex = 304
+        Me.Button25.Tag = "X"
+        Me.Button25.Text = "X"
+        Me.Button25.UseVisualStyleBackColor = True
+        '
+        'bt_6
+        '
+        Me.bt_6.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.bt_6.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.bt_6.Image = CType(resources.GetObject("bt_6.Image"), System.Drawing.Image)
+        Me.bt_6.Location = New System.Drawing.Point(881, 73)
+        Me.bt_6.Name = "bt_6"
+        Me.bt_6.Size = New System.Drawing.Size(60, 60)
+        Me.bt_6.TabIndex = 265
+        Me.bt_6.Tag = "A+"
+        Me.bt_6.UseVisualStyleBackColor = True
+        '
+        'Button26
+        '
+        Me.Button26.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button26.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button26.Location = New System.Drawing.Point(155, 132)
+        Me.Button26.Name = "Button26"
+        Me.Button26.Size = New System.Drawing.Size(60, 60)
+        Me.Button26.TabIndex = 303
+        Me.Button26.Tag = "I"
+        Me.Button26.Text = "I"
+        Me.Button26.UseVisualStyleBackColor = True
+        '
+        'bt_5
+        '
+        Me.bt_5.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.bt_5.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.bt_5.Image = CType(resources.GetObject("bt_5.Image"), System.Drawing.Image)
+        Me.bt_5.Location = New System.Drawing.Point(822, 73)
+        Me.bt_5.Name = "bt_5"
+        Me.bt_5.Size = New System.Drawing.Size(60, 60)
+        Me.bt_5.TabIndex = 266
+        Me.bt_5.Tag = "A-"
+        Me.bt_5.UseVisualStyleBackColor = True
+        '
+        'Button27
+        '
+        Me.Button27.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button27.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button27.Location = New System.Drawing.Point(96, 132)
+        Me.Button27.Name = "Button27"
+        Me.Button27.Size = New System.Drawing.Size(60, 60)
+        Me.Button27.TabIndex = 302
+        Me.Button27.Tag = "O"
+        Me.Button27.Text = "O"
+        Me.Button27.UseVisualStyleBackColor = True
+        '
+        'bt_4
+        '
+        Me.bt_4.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.bt_4.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.bt_4.Image = CType(resources.GetObject("bt_4.Image"), System.Drawing.Image)
+        Me.bt_4.Location = New System.Drawing.Point(763, 73)
+        Me.bt_4.Name = "bt_4"
+        Me.bt_4.Size = New System.Drawing.Size(60, 60)
+        Me.bt_4.TabIndex = 267
+        Me.bt_4.Tag = "IZQ."
+        Me.bt_4.UseVisualStyleBackColor = True
+        '
+        'Button28
+        '
+        Me.Button28.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button28.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button28.Location = New System.Drawing.Point(38, 132)
+        Me.Button28.Name = "Button28"
+        Me.Button28.Size = New System.Drawing.Size(60, 60)
+        Me.Button28.TabIndex = 301
+        Me.Button28.Tag = "U"
+        Me.Button28.Text = "U"
+        Me.Button28.UseVisualStyleBackColor = True
+        '
+        'bt_1
+        '
+        Me.bt_1.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.bt_1.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.bt_1.Image = CType(resources.GetObject("bt_1.Image"), System.Drawing.Image)
+        Me.bt_1.Location = New System.Drawing.Point(764, 132)
+        Me.bt_1.Name = "bt_1"
+        Me.bt_1.Size = New System.Drawing.Size(60, 60)
+        Me.bt_1.TabIndex = 268
+        Me.bt_1.Tag = "DCHA."
+        Me.bt_1.UseVisualStyleBackColor = True
+        '
+        'Button29
+        '
+        Me.Button29.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button29.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button29.Location = New System.Drawing.Point(39, 73)
+        Me.Button29.Name = "Button29"
+        Me.Button29.Size = New System.Drawing.Size(60, 60)
+        Me.Button29.TabIndex = 300
+        Me.Button29.Tag = "Y"
+        Me.Button29.Text = "Y"
+        Me.Button29.UseVisualStyleBackColor = True
+        '
+        'bt_2
+        '
+        Me.bt_2.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.bt_2.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.bt_2.Image = CType(resources.GetObject("bt_2.Image"), System.Drawing.Image)
+        Me.bt_2.Location = New System.Drawing.Point(822, 132)
+        Me.bt_2.Name = "bt_2"
+        Me.bt_2.Size = New System.Drawing.Size(60, 60)
+        Me.bt_2.TabIndex = 269
+        Me.bt_2.Tag = "ABAJO"
+        Me.bt_2.UseVisualStyleBackColor = True
+        '
+        'Button30
+        '
+        Me.Button30.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button30.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button30.Location = New System.Drawing.Point(98, 73)
+        Me.Button30.Name = "Button30"
+        Me.Button30.Size = New System.Drawing.Size(60, 60)
+        Me.Button30.TabIndex = 299
+        Me.Button30.Tag = "T"
+        Me.Button30.Text = "T"
+        Me.Button30.UseVisualStyleBackColor = True
+        '
+        'bt_3
+        '
+        Me.bt_3.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.bt_3.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.bt_3.Image = CType(resources.GetObject("bt_3.Image"), System.Drawing.Image)
+        Me.bt_3.Location = New System.Drawing.Point(881, 132)
+        Me.bt_3.Name = "bt_3"
+        Me.bt_3.Size = New System.Drawing.Size(60, 60)
+        Me.bt_3.TabIndex = 270
+        Me.bt_3.Tag = "IN."
+        Me.bt_3.UseVisualStyleBackColor = True
+        '
+        'Button31
+        '
+        Me.Button31.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button31.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button31.Location = New System.Drawing.Point(157, 73)
+        Me.Button31.Name = "Button31"
+        Me.Button31.Size = New System.Drawing.Size(60, 60)
+        Me.Button31.TabIndex = 298
+        Me.Button31.Tag = "E"
+        Me.Button31.Text = "E"
+        Me.Button31.UseVisualStyleBackColor = True
+        '
+        'bt_7
+        '
+        Me.bt_7.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.bt_7.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.bt_7.Image = CType(resources.GetObject("bt_7.Image"), System.Drawing.Image)
+        Me.bt_7.Location = New System.Drawing.Point(763, 14)
+        Me.bt_7.Name = "bt_7"
+        Me.bt_7.Size = New System.Drawing.Size(60, 60)
+        Me.bt_7.TabIndex = 271
+        Me.bt_7.Tag = "DEL"
+        Me.bt_7.UseVisualStyleBackColor = True
+        '
+        'Button32
+        '
+        Me.Button32.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button32.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button32.Location = New System.Drawing.Point(140, 14)
+        Me.Button32.Name = "Button32"
+        Me.Button32.Size = New System.Drawing.Size(60, 60)
+        Me.Button32.TabIndex = 297
+        Me.Button32.Tag = "Q"
+        Me.Button32.Text = "Q"
+        Me.Button32.UseVisualStyleBackColor = True
+        '
+        'bt_0
+        '
+        Me.bt_0.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.bt_0.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.bt_0.Image = CType(resources.GetObject("bt_0.Image"), System.Drawing.Image)
+        Me.bt_0.Location = New System.Drawing.Point(940, 14)
+        Me.bt_0.Name = "bt_0"
+        Me.bt_0.Size = New System.Drawing.Size(60, 119)
+        Me.bt_0.TabIndex = 272
+        Me.bt_0.Tag = "TAB"
+        Me.bt_0.UseVisualStyleBackColor = True
+        '
+        'Button33
+        '
+        Me.Button33.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button33.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button33.Location = New System.Drawing.Point(81, 14)
+        Me.Button33.Name = "Button33"
+        Me.Button33.Size = New System.Drawing.Size(60, 60)
+        Me.Button33.TabIndex = 296
+        Me.Button33.Tag = "W"
+        Me.Button33.Text = "W"
+        Me.Button33.UseVisualStyleBackColor = True
+        '
+        'bt_ce
+        '
+        Me.bt_ce.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.bt_ce.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.bt_ce.Location = New System.Drawing.Point(940, 132)
+        Me.bt_ce.Name = "bt_ce"
+        Me.bt_ce.Size = New System.Drawing.Size(60, 60)
+        Me.bt_ce.TabIndex = 273
+        Me.bt_ce.Tag = "ESC"
+        Me.bt_ce.Text = "ESC"
+        Me.bt_ce.UseVisualStyleBackColor = True
+        '
+        'Button12
+        '
+        Me.Button12.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button12.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button12.Location = New System.Drawing.Point(454, 73)
+        Me.Button12.Name = "Button12"
+        Me.Button12.Size = New System.Drawing.Size(60, 60)
+        Me.Button12.TabIndex = 295
+        Me.Button12.Tag = "rr"
+        Me.Button12.Text = "rr"
+        Me.Button12.UseVisualStyleBackColor = True
+        '
+        'Button11
+        '
+        Me.Button11.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button11.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button11.Location = New System.Drawing.Point(437, 14)
+        Me.Button11.Name = "Button11"
+        Me.Button11.Size = New System.Drawing.Size(60, 60)
+        Me.Button11.TabIndex = 274
+        Me.Button11.Tag = "B"
+        Me.Button11.Text = "B"
+        Me.Button11.UseVisualStyleBackColor = True
+        '
+        'Button13
+        '
+        Me.Button13.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button13.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button13.Location = New System.Drawing.Point(453, 132)
+        Me.Button13.Name = "Button13"
+        Me.Button13.Size = New System.Drawing.Size(121, 60)
+        Me.Button13.TabIndex = 294
+        Me.Button13.Tag = "r"
+        Me.Button13.Text = "r"
+        Me.Button13.UseVisualStyleBackColor = True
+        '
+        'Button10
+        '
+        Me.Button10.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button10.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button10.Location = New System.Drawing.Point(496, 14)
+        Me.Button10.Name = "Button10"
+        Me.Button10.Size = New System.Drawing.Size(60, 60)
+        Me.Button10.TabIndex = 275
+        Me.Button10.Tag = "H"
+        Me.Button10.Text = "H"
+        Me.Button10.UseVisualStyleBackColor = True
+        '
+        'Button14
+        '
+        Me.Button14.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button14.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button14.Location = New System.Drawing.Point(199, 14)
+        Me.Button14.Name = "Button14"
+        Me.Button14.Size = New System.Drawing.Size(60, 60)
+        Me.Button14.TabIndex = 293
+        Me.Button14.Tag = "W"
+        Me.Button14.Text = "W"
+        Me.Button14.UseVisualStyleBackColor = True
+        '
+        'Button9
+        '
+        Me.Button9.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button9.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button9.Location = New System.Drawing.Point(614, 14)
+        Me.Button9.Name = "Button9"
+        Me.Button9.Size = New System.Drawing.Size(141, 60)
+        Me.Button9.TabIndex = 276
+        Me.Button9.Tag = "VACIAR"
+        Me.Button9.Text = "VACIAR"
+        Me.Button9.UseVisualStyleBackColor = True
+        '
+        'Button15
+        '
+        Me.Button15.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button15.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button15.Location = New System.Drawing.Point(393, 132)
+        Me.Button15.Name = "Button15"
+        Me.Button15.Size = New System.Drawing.Size(60, 60)
+        Me.Button15.TabIndex = 292
+        Me.Button15.Tag = "R"
+        Me.Button15.Text = "R"
+        Me.Button15.UseVisualStyleBackColor = True
+        '
+        'Button8
+        '
+        Me.Button8.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button8.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button8.Location = New System.Drawing.Point(573, 73)
+        Me.Button8.Name = "Button8"
+        Me.Button8.Size = New System.Drawing.Size(60, 60)
+        Me.Button8.TabIndex = 277
+        Me.Button8.Tag = "Z"
+        Me.Button8.Text = "Z"
+        Me.Button8.UseVisualStyleBackColor = True
+        '
+        'Button16
+        '
+        Me.Button16.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button16.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button16.Location = New System.Drawing.Point(333, 132)
+        Me.Button16.Name = "Button16"
+        Me.Button16.Size = New System.Drawing.Size(60, 60)
+        Me.Button16.TabIndex = 291
+        Me.Button16.Tag = "L"
+        Me.Button16.Text = "L"
+        Me.Button16.UseVisualStyleBackColor = True
+        '
+        'Button7
+        '
+        Me.Button7.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button7.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button7.Location = New System.Drawing.Point(514, 73)
+        Me.Button7.Name = "Button7"
+        Me.Button7.Size = New System.Drawing.Size(60, 60)
+        Me.Button7.TabIndex = 278
+        Me.Button7.Tag = "Y"
+        Me.Button7.Text = "Y"
+        Me.Button7.UseVisualStyleBackColor = True
+        '
+        'Button17
+        '
+        Me.Button17.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button17.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button17.Location = New System.Drawing.Point(273, 132)
+        Me.Button17.Name = "Button17"
+        Me.Button17.Size = New System.Drawing.Size(60, 60)
+        Me.Button17.TabIndex = 290
+        Me.Button17.Tag = "S"
+        Me.Button17.Text = "S"
+        Me.Button17.UseVisualStyleBackColor = True
+        '
+        'Button6
+        '
+        Me.Button6.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button6.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button6.Location = New System.Drawing.Point(633, 73)
+        Me.Button6.Name = "Button6"
+        Me.Button6.Size = New System.Drawing.Size(60, 60)
+        Me.Button6.TabIndex = 279
+        Me.Button6.Tag = "K"
+        Me.Button6.Text = "K"
+        Me.Button6.UseVisualStyleBackColor = True
+        '
+        'Button18
+        '
+        Me.Button18.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button18.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button18.Location = New System.Drawing.Point(275, 73)
+        Me.Button18.Name = "Button18"
+        Me.Button18.Size = New System.Drawing.Size(60, 60)
+        Me.Button18.TabIndex = 289
+        Me.Button18.Tag = "U"
+        Me.Button18.Text = "U"
+        Me.Button18.UseVisualStyleBackColor = True
+        '
+        'Button5
+        '
+        Me.Button5.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button5.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button5.Location = New System.Drawing.Point(573, 132)
+        Me.Button5.Name = "Button5"
+        Me.Button5.Size = New System.Drawing.Size(60, 60)
+        Me.Button5.TabIndex = 280
+        Me.Button5.Tag = "C"
+        Me.Button5.Text = "C"
+        Me.Button5.UseVisualStyleBackColor = True
+        '
+        'Button19
+        '
+        Me.Button19.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button19.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button19.Location = New System.Drawing.Point(335, 73)
+        Me.Button19.Name = "Button19"
+        Me.Button19.Size = New System.Drawing.Size(60, 60)
+        Me.Button19.TabIndex = 288
+        Me.Button19.Tag = "V"
+        Me.Button19.Text = "V"
+        Me.Button19.UseVisualStyleBackColor = True
+        '
+        'Button2
+        '
+        Me.Button2.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button2.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button2.Location = New System.Drawing.Point(633, 132)
+        Me.Button2.Name = "Button2"
+        Me.Button2.Size = New System.Drawing.Size(60, 60)
+        Me.Button2.TabIndex = 281
+        Me.Button2.Tag = "P"
+        Me.Button2.Text = "P"
+        Me.Button2.UseVisualStyleBackColor = True
+        '
+        'Button20
+        '
+        Me.Button20.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button20.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button20.Location = New System.Drawing.Point(394, 73)
+        Me.Button20.Name = "Button20"
+        Me.Button20.Size = New System.Drawing.Size(60, 60)
+        Me.Button20.TabIndex = 287
+        Me.Button20.Tag = "E"
+        Me.Button20.Text = "E"
+        Me.Button20.UseVisualStyleBackColor = True
+        '
+        'Button21
+        '
+        Me.Button21.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button21.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button21.Location = New System.Drawing.Point(377, 14)
+        Me.Button21.Name = "Button21"
+        Me.Button21.Size = New System.Drawing.Size(60, 60)
+        Me.Button21.TabIndex = 282
+        Me.Button21.Tag = "N"
+        Me.Button21.Text = "N"
+        Me.Button21.UseVisualStyleBackColor = True
+        '
+        'Button22
+        '
+        Me.Button22.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button22.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button22.Location = New System.Drawing.Point(318, 14)
+        Me.Button22.Name = "Button22"
+        Me.Button22.Size = New System.Drawing.Size(60, 60)
+        Me.Button22.TabIndex = 286
+        Me.Button22.Tag = "M"
+        Me.Button22.Text = "M"
+        Me.Button22.UseVisualStyleBackColor = True
+        '
+        'Button34
+        '
+        Me.Button34.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button34.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button34.Location = New System.Drawing.Point(693, 73)
+        Me.Button34.Name = "Button34"
+        Me.Button34.Size = New System.Drawing.Size(62, 119)
+        Me.Button34.TabIndex = 283
+        Me.Button34.Tag = "."
+        Me.Button34.Text = "."
+        Me.Button34.UseVisualStyleBackColor = True
+        '
+        'Button35
+        '
+        Me.Button35.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button35.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button35.Location = New System.Drawing.Point(258, 14)
+        Me.Button35.Name = "Button35"
+        Me.Button35.Size = New System.Drawing.Size(60, 60)
+        Me.Button35.TabIndex = 285
+        Me.Button35.Tag = "LN"
+        Me.Button35.Text = "LN"
+        Me.Button35.UseVisualStyleBackColor = True
+        '
+        'Button36
+        '
+        Me.Button36.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Button36.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button36.Location = New System.Drawing.Point(555, 14)
+        Me.Button36.Name = "Button36"
+        Me.Button36.Size = New System.Drawing.Size(60, 60)
+        Me.Button36.TabIndex = 284
+        Me.Button36.Tag = "SPACE"
+        Me.Button36.Text = "SPACE"
+        Me.Button36.UseVisualStyleBackColor = True
+        '
+        'tmrIdiomas
+        '
+        Me.tmrIdiomas.Interval = 5000
+        '
+        'codigo
+        '
+        Me.codigo.DataPropertyName = "codigo"
+        Me.codigo.HeaderText = "codigo"
+        Me.codigo.Name = "codigo"
+        Me.codigo.ReadOnly = True
+        Me.codigo.Visible = False
+        '
+        'motivo
+        '
+        Me.motivo.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
+        Me.motivo.DataPropertyName = "DescMotivo"
+        DataGridViewCellStyle3.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        DataGridViewCellStyle3.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.motivo.DefaultCellStyle = DataGridViewCellStyle3
+        Me.motivo.FillWeight = 28.0!
+        Me.motivo.HeaderText = "DescMotivo"
+        Me.motivo.Name = "motivo"
+        Me.motivo.ReadOnly = True
+        '
+        'Fecha
+        '
+        Me.Fecha.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
+        Me.Fecha.DataPropertyName = "Fecha"
+        DataGridViewCellStyle4.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
+        DataGridViewCellStyle4.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Fecha.DefaultCellStyle = DataGridViewCellStyle4
+        Me.Fecha.FillWeight = 20.0!
+        Me.Fecha.HeaderText = "Fecha"
+        Me.Fecha.Name = "Fecha"
+        Me.Fecha.ReadOnly = True
+        '
+        'Importe
+        '
+        Me.Importe.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
+        Me.Importe.DataPropertyName = "Importe"
+        DataGridViewCellStyle5.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
+        DataGridViewCellStyle5.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Importe.DefaultCellStyle = DataGridViewCellStyle5
+        Me.Importe.FillWeight = 20.0!
+        Me.Importe.HeaderText = "Importe"
+        Me.Importe.Name = "Importe"
+        Me.Importe.ReadOnly = True
+        '
+        'NombreEmpleado
+        '
+        Me.NombreEmpleado.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
+        Me.NombreEmpleado.DataPropertyName = "NombreEmpleado"
+        DataGridViewCellStyle6.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
+        DataGridViewCellStyle6.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.NombreEmpleado.DefaultCellStyle = DataGridViewCellStyle6
+        Me.NombreEmpleado.FillWeight = 20.0!
+        Me.NombreEmpleado.HeaderText = "Cliente/Proveedor"
+        Me.NombreEmpleado.Name = "NombreEmpleado"
+        Me.NombreEmpleado.ReadOnly = True
+        '
+        'borrar
+        '
+        Me.borrar.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.DisplayedCells
+        Me.borrar.HeaderText = ""
+        Me.borrar.Image = CType(resources.GetObject("borrar.Image"), System.Drawing.Image)
+        Me.borrar.Name = "borrar"
+        Me.borrar.ReadOnly = True
+        Me.borrar.Width = 5
+        '
+        'frmGastos
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(1008, 729)
+        Me.Controls.Add(Me.fr_menu)
+        Me.Controls.Add(Me.PanelTeclado)
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.Name = "frmGastos"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
+        Me.Text = "Gesti├│n de Gastos"
+        Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
+        Me.fr_menu.ResumeLayout(False)
+        Me.fr_menu.PerformLayout()
+        CType(Me.grid_gastos, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.PanelTeclado.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+End Class
