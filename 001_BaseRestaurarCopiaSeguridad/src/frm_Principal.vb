@@ -1,7 +1,7 @@
 Imports System.IO
 Imports Ionic
 Imports Ionic.Zip
-Imports PanelTactil2017
+Imports PanelTactilTicket
 
 
 ''' <summary>

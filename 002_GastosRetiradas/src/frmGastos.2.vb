@@ -71,7 +71,7 @@ Partial Public Class frmGastos
         End If
     End Sub
     Public Sub lanzarPrincipal()
-        Inicializaciones()
+        InitializeComponent()
         colorear.ColorearFormulario(Me)
 
         cr.ObtenerDimensiones(ancho, alto)

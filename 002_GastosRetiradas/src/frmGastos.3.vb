@@ -1,12 +1,15 @@
 Partial Public Class frmGastos
     Inherits System.Windows.Forms.Form
 
+    Dim tottrabajadores As Integer
+    Dim nomtrabajador As String
+
 #Region "Formularios"
     ''' <summary>
-    ''' The connection must exist before any of the loaders below, since they all query BD.
+    ''' The connection must exist before any of the loaders below, since they all query ObjConexion.
     ''' </summary>
     Private Sub frmGastos_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        BD = New UtilidadesNet.ConexionNet(ConexionBD.Mantenimiento)
+        ObjConexion = New UtilidadesNet.ConexionNet(laConexion)
         Cargarempleados()
         Cargarempleadopanel()
         cargargastos()
@@ -19,14 +22,14 @@ Partial Public Class frmGastos
 
     Sub Cargarempleados()
         Dim datostabla As DataTableReader
-        datostabla = BD.ConsultaBD_DataTableReader(My.Resources.CondicionComplementariaEmpleados)
+        datostabla = ObjConexion.ConsultaBD_DataTableReader(My.Resources.CondicionComplementariaEmpleados)
         If datostabla.Read Then
             ' Only the first row is read, and a null count becomes 0.
             tottrabajadores = IIf(IsDBNull(datostabla("cantidad")), 0, datostabla("cantidad"))
         End If
 
-        ' If no row matches codtrab, nomtrabajador keeps its earlier value.
-        datostabla = BD.ConsultaBD_DataTableReader(My.Resources.CargarPanelesEmpleados & " AND e." & My.Resources.CampoEmpleado & "= " & codtrab & My.Resources.FinCondicionEmpleado)
+        ' If no row matches codEmpleadoSel, nomtrabajador keeps its earlier value.
+        datostabla = ObjConexion.ConsultaBD_DataTableReader(My.Resources.CargarPanelesEmpleados & " AND e." & My.Resources.CampoEmpleado & "= " & codEmpleadoSel & My.Resources.FinCondicionEmpleado)
         If datostabla.Read Then
             nomtrabajador = datostabla("nomempleado")
         End If
@@ -40,7 +43,7 @@ Partial Public Class frmGastos
     Private Function cargartituloycantidad(codigotitulo As Integer) As String
         Dim vlldesc As String
         vlldesc = My.Resources.CampoDescripcionTitulo
-        Dim dtTitulo As DataTableReader = BD.ConsultaBD_DataTableReader(My.Resources.ObtenerTituloEmpleados & codigotitulo)
+        Dim dtTitulo As DataTableReader = ObjConexion.ConsultaBD_DataTableReader(My.Resources.ObtenerTituloEmpleados & codigotitulo)
         If dtTitulo.Read Then
             lblTitulo.Text = dtTitulo(My.Resources.CampoDescripcion)
         End If
@@ -52,7 +55,7 @@ Partial Public Class frmGastos
         Dim indice As Integer = 0
         Dim listadoempleados As New List(Of Object)
         Dim datostabla As DataTableReader
-        datostabla = BD.ConsultaBD_DataTableReader(My.Resources.CargarPanelesEmpleados)
+        datostabla = ObjConexion.ConsultaBD_DataTableReader(My.Resources.CargarPanelesEmpleados)
         Do While datostabla.Read
 
             objPanel_Empleado = New PanelTactil2017.ObjetoPanel
@@ -92,12 +95,12 @@ Partial Public Class frmGastos
 
             ' ToString turns null fields into empty strings, so null columns do not stop the
             ' object being built.
-            Dim objemp As New objArticulo(datostabla(My.Resources.CampoCodigo).ToString, datostabla(My.Resources.CampoDescripcion).ToString, datostabla(My.Resources.CampoNombre).ToString, datostabla(My.Resources.CampoFoto).ToString, datostabla(My.Resources.CampoColorEmpleado).ToString, datostabla(My.Resources.CampoPais).ToString)
+            Dim objemp As New empleado(datostabla(My.Resources.CampoCodigo).ToString, datostabla(My.Resources.CampoDescripcion).ToString, datostabla(My.Resources.CampoNombre).ToString, datostabla(My.Resources.CampoFoto).ToString, datostabla(My.Resources.CampoColorEmpleado).ToString, datostabla(My.Resources.CampoPais).ToString)
 
 
             objPanel_Empleado.Valor = objemp
 
-            AddHandler objPanel_Empleado.ClickBoton, AddressOf Trabajador_click
+            AddHandler objPanel_Empleado.ClickBoton, AddressOf cuando_seleccionamos_terminal_sobre_el_panel
             listadoempleados.Add(objPanel_Empleado)
             indice += 1
         Loop
@@ -113,13 +116,13 @@ Partial Public Class frmGastos
         Select Case cbColor
 
             Case 0
-                objColor = ColoresBotonesPanaderia.ObtenercolorZoom4
+                objColor = colorear.ObtenercolorZoom4
             Case 1
-                objColor = ColoresBotonesPanaderia.ObtenercolorZoom3
+                objColor = colorear.ObtenercolorZoom3
             Case 2
-                objColor = ColoresBotonesPanaderia.ObtenercolorZoom2
+                objColor = colorear.ObtenercolorZoom2
             Case 3
-                objColor = ColoresBotonesPanaderia.ObtenercolorZoom1
+                objColor = colorear.ObtenercolorZoom1
 
         End Select
         Return objColor

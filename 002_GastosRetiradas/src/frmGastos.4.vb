@@ -66,11 +66,11 @@ Partial Public Class frmGastos
 
     Private Sub txtPW_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPW.GotFocus
         control_actual = CType(sender, TextBox)
-        txtPW.BackColor = objColor.ObtenerColor_Foco
+        txtPW.BackColor = colorear.ObtenerColor_Foco
     End Sub
 
     Private Sub txtPW_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPW.LostFocus
-        txtPW.BackColor = objColor.ObtenercolorTextBox
+        txtPW.BackColor = colorear.ObtenercolorTextBox
     End Sub
 
     Private Sub txtPW_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtPW.KeyPress
@@ -83,9 +83,9 @@ Partial Public Class frmGastos
     Sub cargargastos()
         Dim sql As String
 
-        sql = "SELECT conceptogasto as '" & CadenasMultiIdioma.Msg_2506 & "',  importegasto as '" & CadenasMultiIdioma.Msg_2694 & "', CONVERT(NVARCHAR(50),codigogasto)  as 'codigo'  FROM gastos WHERE codempleado = '" & cod_empleado & "'"
+        sql = "SELECT conceptogasto as '" & CadenasMultiIdioma.Msg_2506 & "',  importegasto as '" & CadenasMultiIdioma.Msg_2694 & "', CONVERT(NVARCHAR(50),codigogasto)  as 'codigo'  FROM gastos WHERE codempleado = '" & codEmpleadoSel & "'"
         Dim dt As DataTable
-        dt = objconect.ConsultaBD_DataTable(sql)
+        dt = ObjConexion.ConsultaBD_DataTable(sql)
         grid_gastos.DataSource = dt
         For Each rw As DataGridViewRow In grid_gastos.Rows
             rw.Height = 40
@@ -99,7 +99,7 @@ Partial Public Class frmGastos
                 Dim decision As MsgBoxResult = MsgBox(CadenasMultiIdioma.Msg_2585, MsgBoxStyle.YesNo, CadenasMultiIdioma.Msg_2583)
                 If decision = vbYes Then
 
-                    objconect.Delete_BD_Local(CadenasMultiIdioma.Msg_2501, "", False, CadenasMultiIdioma.Msg_2514 & grid_gastos.Rows(fila).Cells(CadenasMultiIdioma.Msg_2526).Value.ToString)
+                    ObjConexion.Delete_BD_Local(CadenasMultiIdioma.Msg_2501, "", False, CadenasMultiIdioma.Msg_2514 & grid_gastos.Rows(fila).Cells(CadenasMultiIdioma.Msg_2526).Value.ToString)
                     cargargastos()
 
                 End If
@@ -113,8 +113,8 @@ Partial Public Class frmGastos
                 codigogasto = CInt(codigo)
                 Dim q15936 As String
                 Dim datos As DataTableReader
-                q15936 = CadenasMultiIdioma.Msg_2504 & codigogasto & CadenasMultiIdioma.Msg_2507 & cod_empleado & CadenasMultiIdioma.Msg_2508
-                datos = objconect.ConsultaBD_DataTableReader(q15936)
+                q15936 = CadenasMultiIdioma.Msg_2504 & codigogasto & CadenasMultiIdioma.Msg_2507 & codEmpleadoSel & CadenasMultiIdioma.Msg_2508
+                datos = ObjConexion.ConsultaBD_DataTableReader(q15936)
                 If datos.Read Then
                     txt_conceptogasto.Text = IIf(IsDBNull(datos.Item(CadenasMultiIdioma.Msg_2513)), "", datos.Item(CadenasMultiIdioma.Msg_2513))
                     txt_importegasto.Text = IIf(IsDBNull(datos.Item(CadenasMultiIdioma.Msg_2509)), CadenasMultiIdioma.Msg_2102, datos.Item(CadenasMultiIdioma.Msg_2509))
@@ -145,9 +145,9 @@ Partial Public Class frmGastos
                 q15936 = q15936 & CadenasMultiIdioma.Msg_2535 & txt_conceptogasto.Text.Replace("'", "''") & CadenasMultiIdioma.Msg_2516
                 q15936 = q15936 & CadenasMultiIdioma.Msg_2602 & today & CadenasMultiIdioma.Msg_2516
                 q15936 = q15936 & CadenasMultiIdioma.Msg_2603 & itime & CadenasMultiIdioma.Msg_2516
-                q15936 = q15936 & CadenasMultiIdioma.Msg_2604 & cod_empleado & CadenasMultiIdioma.Msg_2516
+                q15936 = q15936 & CadenasMultiIdioma.Msg_2604 & codEmpleadoSel & CadenasMultiIdioma.Msg_2516
                 q15936 = q15936 & CadenasMultiIdioma.Msg_2605
-                objconect.Insert_BD_Local(CadenasMultiIdioma.Msg_2502, q15936, "", False, "")
+                ObjConexion.Insert_BD_Local(CadenasMultiIdioma.Msg_2502, q15936, "", False, "")
                 resultado = True
             End If
         Else
@@ -159,8 +159,8 @@ Partial Public Class frmGastos
             Else
                 q15936 = q15936 & CadenasMultiIdioma.Msg_2523 & txt_importegasto.Text.Replace("'", "''") & CadenasMultiIdioma.Msg_2516
                 q15936 = q15936 & CadenasMultiIdioma.Msg_2535 & txt_conceptogasto.Text.Replace("'", "''") & CadenasMultiIdioma.Msg_2516
-                q15936 = q15936 & CadenasMultiIdioma.Msg_2604 & cod_empleado & CadenasMultiIdioma.Msg_2516
-                objconect.Update_BD_Local(CadenasMultiIdioma.Msg_2501, q15936, "", False, CadenasMultiIdioma.Msg_2533 & codigogasto & CadenasMultiIdioma.Msg_2514, False, "", "", "", -1L)
+                q15936 = q15936 & CadenasMultiIdioma.Msg_2604 & codEmpleadoSel & CadenasMultiIdioma.Msg_2516
+                ObjConexion.Update_BD_Local(CadenasMultiIdioma.Msg_2501, q15936, "", False, CadenasMultiIdioma.Msg_2533 & codigogasto & CadenasMultiIdioma.Msg_2514, False, "", "", "", -1L)
                 resultado = True
             End If
 
@@ -178,7 +178,7 @@ Partial Public Class frmGastos
         Dim datos As DataTableReader
         codigo = 1
         q15936 = CadenasMultiIdioma.Msg_2514
-        datos = objconect.ConsultaBD_DataTableReader(q15936)
+        datos = ObjConexion.ConsultaBD_DataTableReader(q15936)
         If datos.Read Then
             If Not IsDBNull(datos.Item(CadenasMultiIdioma.Msg_2595)) Then
                 codigo = datos.Item(CadenasMultiIdioma.Msg_2595) + 1
@@ -221,7 +221,7 @@ Partial Public Class frmGastos
         control_actual.SelectionStart = control_actual.Text.Length
 
         Dim boton As Button = DirectCast(tecla, Button)
-        If boton.Tag > 1 Then
+        If boton.Tag.Length > 1 Then
             If boton.Tag = "B" Then
                 Tecla_Leida = 8
             ElseIf boton.Tag = "E" Then
@@ -234,7 +234,7 @@ Partial Public Class frmGastos
 
                 Case "txtPW"
 
-                    tecla_car = objComprobacionesNet.textoNumerico(boton.Tag, control_actual, txtFoco_salirsi)
+                    tecla_car = ObjComprobaciones.textoNumerico(boton.Tag, control_actual, txtFoco_salirsi)
 
             End Select
 
@@ -254,20 +254,20 @@ Partial Public Class frmGastos
 
     Private Sub txt_conceptogasto_GotFocus(sender As Object, e As EventArgs) Handles txt_conceptogasto.GotFocus
         control_actual = DirectCast(sender, TextBox)
-        txt_conceptogasto.BackColor = objColor.ObtenerColor_Foco
+        txt_conceptogasto.BackColor = colorear.ObtenerColor_Foco
     End Sub
 
     Private Sub txt_conceptogasto_LostFocus(sender As Object, e As EventArgs) Handles txt_conceptogasto.LostFocus
-        txt_conceptogasto.BackColor = objColor.ObtenercolorTextBox
+        txt_conceptogasto.BackColor = colorear.ObtenercolorTextBox
     End Sub
 
     Private Sub txt_importegasto_GotFocus(sender As Object, e As EventArgs) Handles txt_importegasto.GotFocus
         control_actual = DirectCast(sender, TextBox)
-        txt_importegasto.BackColor = objColor.ObtenerColor_Foco
+        txt_importegasto.BackColor = colorear.ObtenerColor_Foco
     End Sub
 
     Private Sub txt_importegasto_LostFocus(sender As Object, e As EventArgs) Handles txt_importegasto.LostFocus
-        txt_importegasto.BackColor = objColor.ObtenercolorTextBox
+        txt_importegasto.BackColor = colorear.ObtenercolorTextBox
     End Sub
 
     Private Sub Label18_Click(sender As Object, e As EventArgs) Handles Label18.Click

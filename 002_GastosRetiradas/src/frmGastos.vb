@@ -1,6 +1,6 @@
 Imports UtilidadesNet
 Imports System.Data.OleDb
-Imports PanelTactil2017
+Imports PanelTactilTicket
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class frmGastos
@@ -101,18 +101,18 @@ Partial Public Class frmGastos
     Public Sub New(ByVal conexion As OleDbConnection, ByVal disco As String, ByVal proc As String, ByVal idiomaTrad As String)
 
         ' The connection must be stored before ConexionNet, ColorearNet and RedimensionarNet are
-        ' built, because each one is given conecBaseDatos. They all share the caller's connection
+        ' built, because each one is given laConexion. They all share the caller's connection
         ' object.
-        conecBaseDatos = conexion
-        conexionUtil = New ConexionNet(conecBaseDatos)
+        laConexion = conexion
+        ObjConexion = New ConexionNet(laConexion)
 
         discoApp = disco
         carpetaApp = proc
 
         ' The last argument joins the assembly name with the form's full type name, namespace
         ' included. Renaming or moving the form changes that string.
-        formColorNet = New ColorearNet(conecBaseDatos, discoApp, carpetaApp, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name + "." + Me.GetType.ToString())
-        formRedimNet = New UtilidadesNet.RedimensionarNet(conecBaseDatos, discoApp, carpetaApp)
+        colorear = New ColorearNet(laConexion, discoApp, carpetaApp, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name + "." + Me.GetType.ToString())
+        cr = New UtilidadesNet.RedimensionarNet(laConexion, discoApp, carpetaApp)
         idioma = idiomaTrad
 
         ' Plain concatenation with no separator added or removed, so disco and proc must already
@@ -129,7 +129,7 @@ Partial Public Class frmGastos
         ' The provider is matched case-insensitively within the connection string, and only these
         ' two SQL Server OLE DB providers count. Any other provider, such as an Access one, leaves
         ' esAccesoSql False.
-        If LCase(conecBaseDatos.ConnectionString).Contains("provider=sqloledb") Or LCase(conecBaseDatos.ConnectionString).Contains("provider=sqlncli11") Then
+        If LCase(laConexion.ConnectionString).Contains("provider=sqloledb") Or LCase(laConexion.ConnectionString).Contains("provider=sqlncli11") Then
             esAccesoSql = True
             cadenaBD = ""
         End If

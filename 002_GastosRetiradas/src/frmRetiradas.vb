@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.Data.OleDb
 Imports UtilidadesNet
-Imports PanelTactil2017
+Imports PanelTactilTicket
 
 Public Class frmRetiradas
     Shared myInstance As frmRetiradas

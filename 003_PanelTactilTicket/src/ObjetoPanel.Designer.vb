@@ -25,6 +25,8 @@ Partial Class ObjetoPanel
         Me.lblTexto = New System.Windows.Forms.Label()
         Me.txtTicket = New System.Windows.Forms.TextBox()
         Me.lblVerde = New System.Windows.Forms.Label()
+        Me.picImagen = New System.Windows.Forms.PictureBox()
+        Me.cmdBoton = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
         'lblTexto
@@ -58,11 +60,34 @@ Partial Class ObjetoPanel
         Me.lblVerde.TabIndex = 4
         Me.lblVerde.Visible = False
         '
+        'picImagen
+        '
+        Me.picImagen.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.picImagen.Location = New System.Drawing.Point(10, 36)
+        Me.picImagen.Name = "picImagen"
+        Me.picImagen.Size = New System.Drawing.Size(230, 154)
+        Me.picImagen.Visible = False
+        '
+        'cmdBoton
+        '
+        Me.cmdBoton.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.cmdBoton.Location = New System.Drawing.Point(0, 26)
+        Me.cmdBoton.Name = "cmdBoton"
+        Me.cmdBoton.Size = New System.Drawing.Size(250, 174)
+        Me.cmdBoton.UseVisualStyleBackColor = False
+        Me.cmdBoton.Visible = False
+        '
         'ObjetoPanel
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.Controls.Add(Me.lblVerde)
+        Me.Controls.Add(Me.picImagen)
+        Me.Controls.Add(Me.cmdBoton)
         Me.Controls.Add(Me.txtTicket)
         Me.Controls.Add(Me.lblTexto)
         Me.DoubleBuffered = True
@@ -76,4 +101,6 @@ Partial Class ObjetoPanel
     Friend WithEvents lblTexto As Label
     Friend WithEvents txtTicket As TextBox
     Friend WithEvents lblVerde As Label
+    Friend WithEvents picImagen As PictureBox
+    Friend WithEvents cmdBoton As Button
 End Class

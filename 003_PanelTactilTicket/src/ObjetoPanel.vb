@@ -148,6 +148,50 @@ Public Class ObjetoPanel
             lblTexto.Height = value
         End Set
     End Property
+    Public Property ImagenPictureBox As Image
+        Get
+            Return picImagen.Image
+        End Get
+        Set(value As Image)
+            picImagen.Image = value
+        End Set
+    End Property
+    Public Property MostrarImagen As Boolean
+        Get
+            Return picImagen.Visible
+        End Get
+        Set(value As Boolean)
+            picImagen.Visible = value
+        End Set
+    End Property
+    ''' <summary>
+    ''' A colour makes the control a tile: the button shows under the caption, over the ticket box.
+    ''' </summary>
+    Public Property ColorBoton As Color
+        Get
+            Return cmdBoton.BackColor
+        End Get
+        Set(value As Color)
+            cmdBoton.BackColor = value
+            cmdBoton.Visible = True
+        End Set
+    End Property
+    Public Property ModoTamañoImagenPictureBox As PictureBoxSizeMode
+        Get
+            Return picImagen.SizeMode
+        End Get
+        Set(value As PictureBoxSizeMode)
+            picImagen.SizeMode = value
+        End Set
+    End Property
+    Public Property FuenteTextoBoton As Font
+        Get
+            Return cmdBoton.Font
+        End Get
+        Set(value As Font)
+            cmdBoton.Font = value
+        End Set
+    End Property
     Public Property LabelVerdeVisible As Boolean
         Get
             Return lblVerde.Visible
@@ -158,14 +202,14 @@ Public Class ObjetoPanel
     End Property
 
     Public Event ClickBoton(ByVal sender As Object, ByVal contenedor As ObjetoPanel)
-    Private Sub ClickBoton1(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ClickBoton1(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdBoton.Click
         RaiseEvent ClickBoton(sender, Me)
     End Sub
-    Private Sub ClickBoton2(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ClickBoton2(ByVal sender As Object, ByVal e As System.EventArgs) Handles picImagen.Click
         RaiseEvent ClickBoton(sender, Me)
     End Sub
     Public Event MouseMouveBoton(ByVal sender As Object, ByVal contenedor As ObjetoPanel)
-    Private Sub MouseMouveBoton1(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub MouseMouveBoton1(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmdBoton.MouseMove
         RaiseEvent MouseMouveBoton(sender, Me)
     End Sub
     Public Event ClickLabel(ByVal sender As Object, ByVal contenedor As ObjetoPanel)
