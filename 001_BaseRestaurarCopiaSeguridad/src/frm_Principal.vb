@@ -48,6 +48,7 @@ Public Class frm_Principal
     Private Sub frm_Principal_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
 
         cargarPwdDirector()
+        CargarEmpleados()
         ' DataSource is read before the connection is disposed, since the restore needs this path
         ' afterwards.
         pathConexionBD = con.DataSource
