@@ -1,0 +1,174 @@
+Imports BaseRestaurarCopiaSeguridad
+Imports Ionic.Zip
+
+''' <summary>
+''' frm_Principal over Informes.accdb and the program's own "&lt;product&gt;.accdb", made from the
+''' schema 001 ships, in the folder of the tests.
+''' </summary>
+Public Class RestaurarTest
+    Implements IDisposable
+
+    Private ReadOnly _bd As String = Application.ProductName & ".accdb"
+    Private ReadOnly _anterior As String = Path.Combine(Carpeta, Application.ProductName & "_anterior.accdb")
+    Private ReadOnly _zip As String = Path.Combine(Carpeta, "copia.zip")
+    Private ReadOnly _dialogos As New Dialogos()
+    Private _formulario As frm_Principal
+
+    Public Sub New()
+        For Each resto As String In {_anterior, _zip, Path.Combine(Carpeta, "bloqueo"), Path.Combine(Carpeta, "sub", "nota.txt")}
+            If File.Exists(resto) Then File.Delete(resto)
+        Next
+        CrearBD("Informes.accdb", "Informes.sql")
+        Ejecutar("Informes.accdb", "INSERT INTO listadostemporal VALUES (?, ?)", "CPU1", "D1")
+        CrearBD(_bd, "Programa.sql")
+        Ejecutar(_bd, "INSERT INTO Relaciones_Fijas VALUES ('Director', ?)", "1234")
+        For Each e As Object() In {New Object() {"Ana", "Pérez", &HFF8000, "11", 0}, New Object() {"Luis", "Gómez", DBNull.Value, "22", 0},
+                                   New Object() {"Eva", "Ruiz", DBNull.Value, "33", 1}, New Object() {"Juan", "Sanz", DBNull.Value, "44", 0}}
+            Ejecutar(_bd, "INSERT INTO empleados (nombre, apellidos, color, clave, borrar) VALUES (?, ?, ?, ?, ?)", e)
+        Next
+        Ejecutar(_bd, "INSERT INTO Colores_Formulario (terminal, formulario, fondo, letra, zoom2, zoom3) VALUES (?, ?, ?, ?, ?, ?)",
+                 "D1CPU1", "BaseRestaurarCopiaSeguridad-frm_Principal", &H102030, &HFF0000, &HFF00, &HFF)
+        Ejecutar(_bd, "INSERT INTO Dimensiones_Terminal VALUES (?, ?, ?)", "D1CPU1", 800, 600)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If _formulario IsNot Nothing Then _formulario.Dispose()
+        _dialogos.Dispose()
+    End Sub
+
+    Private Function Abrir() As frm_Principal
+        _formulario = New frm_Principal()
+        _formulario.Show()
+        Return _formulario
+    End Function
+
+    Private Sub Pulsar(ByVal boton As String)
+        Buscar(Of Button)(_formulario, boton).PerformClick()
+    End Sub
+
+    Private Function Teselas() As List(Of PanelTactilTicket.ObjetoPanel)
+        Return Todos(_formulario).OfType(Of PanelTactilTicket.ObjetoPanel).ToList()
+    End Function
+
+    Private Sub CrearZip(ByVal ParamArray entradas() As String)
+        Using zip As New ZipFile()
+            For Each entrada As String In entradas
+                zip.AddEntry(entrada, If(entrada = _bd, File.ReadAllBytes(Path.Combine(Carpeta, "Informes.accdb")), New Byte() {1, 2, 3}))
+            Next
+            zip.Save(_zip)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' From the info panel, through the password panel, to the restore with the given password.
+    ''' </summary>
+    Private Sub Restaurar(ByVal clave As String, ByVal archivo As String)
+        Abrir()
+        Pulsar("cmdAceptar")
+        Buscar(Of TextBox)(_formulario, "txtClave").Text = clave
+        _dialogos.Archivo = archivo
+        Pulsar("cmdAceptar")
+    End Sub
+
+    <Fact>
+    Public Sub AlAbrirMuestraLaInformacionConLosAjustesDelTerminal()
+        Abrir()
+        Assert.True(Buscar(Of Panel)(_formulario, "frInfo").Visible)
+        Assert.False(Buscar(Of Panel)(_formulario, "frPidePassword").Visible)
+        Assert.Equal(800, _formulario.Width)
+        Assert.InRange(_formulario.Height, 599, 601)
+        Assert.Equal(Color.FromArgb(255, &H10, &H20, &H30), _formulario.BackColor)
+        Assert.Equal(Color.FromArgb(255, 255, 0, 0), Buscar(Of Label)(_formulario, "lblInfo").ForeColor)
+        Assert.Equal("Restaurar Copia de Seguridad", Buscar(Of Label)(_formulario, "lblTitulo").Text)
+        Assert.Equal({"Ana Pérez", "Luis Gómez", "Juan Sanz"}, Teselas().Select(Function(t) t.TextoLabel))
+        Assert.Equal({Color.FromArgb(255, 255, 128, 0), Color.FromArgb(255, 0, 0, 255), Color.FromArgb(255, 0, 255, 0)}, Teselas().Select(Function(t) t.ColorBoton))
+    End Sub
+
+    <Fact>
+    Public Sub OtroIdiomaTraduceElFormulario()
+        Ejecutar(_bd, "INSERT INTO Traducciones VALUES ('frm_Principal', 'lblTitulo', ?)", "Restore backup")
+        Ejecutar(_bd, "INSERT INTO opciones VALUES (?)", "Castellano")
+        Assert.Equal("Restaurar Copia de Seguridad", Buscar(Of Label)(Abrir(), "lblTitulo").Text)
+        _formulario.Dispose()
+        Ejecutar(_bd, "UPDATE opciones SET idioma = ?", "English")
+        Assert.Equal("Restore backup", Buscar(Of Label)(Abrir(), "lblTitulo").Text)
+    End Sub
+
+    <Fact>
+    Public Sub ElPrimerAceptarPideLaClaveYUnaTeselaEligeEmpleado()
+        Abrir()
+        Pulsar("cmdAceptar")
+        Assert.True(Buscar(Of Panel)(_formulario, "frPidePassword").Visible)
+        Assert.False(Buscar(Of Panel)(_formulario, "frInfo").Visible)
+        Buscar(Of Button)(Teselas()(1), "cmdBoton").PerformClick()
+        Assert.Equal("Luis Gómez", Buscar(Of Label)(_formulario, "lblNomUsuario").Text)
+        Buscar(Of TextBox)(_formulario, "txtClave").Text = "1234"
+        Pulsar("cmdAceptar")
+        Assert.Empty(_dialogos.Mensajes)
+        _dialogos.Archivo = Nothing
+        Buscar(Of TextBox)(_formulario, "txtClave").Text = "22"
+        Pulsar("cmdAceptar")
+        Assert.Single(_dialogos.Mensajes)
+    End Sub
+
+    <Fact>
+    Public Sub RestauraLaCopiaYGuardaLaAnterior()
+        Dim antes As Byte() = File.ReadAllBytes(Path.Combine(Carpeta, _bd))
+        CrearZip(_bd, "sub/nota.txt", "../fuera.txt")
+        Restaurar("1234", _zip)
+        Assert.Equal(antes, File.ReadAllBytes(_anterior))
+        Assert.Equal(File.ReadAllBytes(Path.Combine(Carpeta, "Informes.accdb")), File.ReadAllBytes(Path.Combine(Carpeta, _bd)))
+        Assert.True(File.Exists(Path.Combine(Carpeta, "sub", "nota.txt")))
+        Assert.False(File.Exists(Path.Combine(Carpeta, "..", "fuera.txt")))
+        Assert.Equal({"La copia de seguridad ha sido restaurada con éxito. Necesita reiniciar el programa."}, _dialogos.Mensajes)
+        Assert.True(_formulario.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub SinArchivoElegidoNoRestaura()
+        Restaurar("1234", Nothing)
+        Assert.False(File.Exists(_anterior))
+        Assert.Equal({"La copia de seguridad no ha podido ser restaurada compruebe que el archivo seleccionado es correcto."}, _dialogos.Mensajes)
+        Assert.False(_formulario.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub UnaEntradaQueNoSeExtraeDaSuErrorYElFallo()
+        File.WriteAllText(Path.Combine(Carpeta, "bloqueo"), "")
+        CrearZip("bloqueo/x.txt")
+        Restaurar("1234", _zip)
+        Assert.Equal(2, _dialogos.Mensajes.Count)
+        Assert.StartsWith("4 Error al restaurar copia: ", _dialogos.Mensajes(0))
+        Assert.StartsWith("La copia de seguridad no ha podido", _dialogos.Mensajes(1))
+    End Sub
+
+    <Fact>
+    Public Sub SinBaseEnLaCopiaSoloVuelveLaAnteriorSiHayLaDelServidor()
+        CrearZip("otro.txt")
+        Restaurar("1234", _zip)
+        Assert.False(File.Exists(Path.Combine(Carpeta, _bd)))
+        Dim servidor As String = Path.Combine(Carpeta, "solver", "servidornet", Application.ProductName & "Net", Application.ProductName & ".mdb")
+        Directory.CreateDirectory(Path.GetDirectoryName(servidor))
+        File.WriteAllText(servidor, "")
+        Try
+            CrearBD(_bd, "Programa.sql")
+            Ejecutar(_bd, "INSERT INTO Relaciones_Fijas VALUES ('Director', ?)", "")
+            Restaurar("", _zip)
+            Assert.True(File.Exists(Path.Combine(Carpeta, _bd)))
+            Assert.False(File.Exists(_anterior))
+        Finally
+            File.Delete(servidor)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CancelarCierraYMaximizarReescala()
+        Abrir()
+        Dim hijo As Panel = Buscar(Of Panel)(_formulario, "frHijo")
+        Dim ancho As Integer = hijo.Width
+        _formulario.WindowState = FormWindowState.Maximized
+        Assert.Equal(ancho * _formulario.Width \ 800, hijo.Width, 2)
+        Pulsar("cmdCancelar")
+        Assert.True(_formulario.IsDisposed)
+    End Sub
+End Class
