@@ -55,7 +55,14 @@ Public Module Ayuda
     ''' A click as the user gives it, for controls that have no PerformClick.
     ''' </summary>
     Public Sub Pulsar(ByVal c As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
+        Lanzar(c, "Click", EventArgs.Empty)
+    End Sub
+
+    ''' <summary>
+    ''' Raises the control's event as Windows Forms does, through its On method.
+    ''' </summary>
+    Public Sub Lanzar(ByVal c As Control, ByVal evento As String, ByVal e As EventArgs)
+        GetType(Control).GetMethod("On" & evento, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {e})
     End Sub
 
     ''' <summary>

@@ -189,7 +189,7 @@ Public Class frmRetiradas
     End Sub
 
     Private Sub ObtenerTotalGastos()
-        Dim drd As DataTableReader = conOptimizada.ConsultaBD_DataTableReader("Select Round( SUM(Importe),2) as TotalGastos from Gastos_Retiradas Where Fecha='" & Format(Now, ConsultaMultiIdiomaVarDefect) & "'")
+        Dim drd As DataTableReader = conOptimizada.ConsultaBD_DataTableReader("Select Round( SUM(Importe),2) as TotalGastos from Gastos_Retiradas Where Fecha='" & Now.ToShortDateString & "'")
         If drd.Read Then totalGastosDeEmpleado = IIf(IsDBNull(drd.Item("TotalGastos")), 0, drd.Item("TotalGastos"))
         drd.Close()
     End Sub

@@ -1,0 +1,95 @@
+''' <summary>
+''' The till's database Caja.accdb, made from the schema 002 ships, with two employees and two
+''' users (the first with a password, the second without), today's withdrawals worth 100 and this
+''' terminal's settings; and an open connection to it, as the till program hands it over.
+''' </summary>
+Public MustInherit Class PruebaCaja
+    Implements IDisposable
+
+    Protected Const Terminal As String = "D1CPU1"
+    Protected ReadOnly Dialogos As New Dialogos()
+    Protected ReadOnly ConexionCaja As Object
+    Protected Formulario As Form
+
+    Protected Sub New()
+        CrearCaja("Caja.accdb")
+        ConexionCaja = Conexion(GetType(GastosRetiradas.frmGastos), "Caja.accdb")
+    End Sub
+
+    Protected Shared Sub CrearCaja(ByVal ruta As String)
+        CrearBD(ruta, "Caja.sql")
+        Ejecutar(ruta, "INSERT INTO empleados (codigo, nombre, apellidos, color, clave) VALUES (7, ?, ?, ?, ?), (8, ?, ?, NULL, NULL)", "Ana", "Pérez", &HFF8000, "11", "Luis", "Gómez")
+        Ejecutar(ruta, "INSERT INTO gastos (codempleado, conceptogasto, importegasto) VALUES ('7', ?, 5), ('8', ?, 9)", "Pan", "Sal")
+        Ejecutar(ruta, "INSERT INTO Usuario (IDUsuario, Nom_Usuario, Apel_Usuario, Color_asignado, contrasena) VALUES (1, ?, ?, ?, ?), (2, ?, ?, NULL, '')", "Ana", "Pérez", &HFF8000, "Abc", "Luis", "Gómez")
+        Ejecutar(ruta, "INSERT INTO Gastos_Retiradas VALUES ('2', 60, ?, '09:00', 'Caja 1'), ('2', 40, ?, '10:00', 'Caja 1'), ('2', 900, '01/01/2000', '10:00', 'Caja 1')", Now.ToShortDateString, Now.ToShortDateString)
+        Ejecutar(ruta, "INSERT INTO T_Conf_Panel_Piezas_H VALUES (2)")
+        Ejecutar(ruta, "INSERT INTO T_Conf_Objetos_Panel VALUES (2, ?, ?)", Terminal, "Caja 1")
+        Ejecutar(ruta, "INSERT INTO Dimensiones_Terminal VALUES (?, 900, 700)", Terminal)
+        For Each formulario As String In {"GastosRetiradas.GastosRetiradas.frmRetiradas", "GastosRetiradas.GastosRetiradas.frmGastos", "GastosRetiradas:GastosRetiradas.frmGastos"}
+            Ejecutar(ruta, "INSERT INTO Colores_Formulario (terminal, formulario, fondo, foco, caja, zoom3) VALUES (?, ?, ?, ?, ?, ?)", Terminal, formulario, &H102030, &HFFFF00, &HFFFFFF, &HFF)
+        Next
+        For Each formulario As String In {"frmRetiradas", "frmGastos"}
+            Ejecutar(ruta, "INSERT INTO Traducciones VALUES (?, 'lblTitulo', ?)", formulario, "Translated")
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Formulario IsNot Nothing Then Formulario.Dispose()
+        Dialogos.Dispose()
+        ConexionCaja.Close()
+    End Sub
+
+    Protected Function Mostrar(ByVal f As Form) As Form
+        Formulario = f
+        f.Show()
+        Return f
+    End Function
+
+    Protected Sub Pulsar(ByVal boton As String)
+        Buscar(Of Button)(Formulario, boton).PerformClick()
+    End Sub
+
+    Protected Function Teselas() As List(Of PanelTactilTicket.ObjetoPanel)
+        Return Todos(Formulario).OfType(Of PanelTactilTicket.ObjetoPanel).ToList()
+    End Function
+
+    Protected Sub Elegir(ByVal tesela As Integer)
+        Buscar(Of Button)(Teselas()(tesela), "cmdBoton").PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' Sized, coloured and titled from the terminal's settings.
+    ''' </summary>
+    Protected Sub ComprobarAjustes(ByVal titulo As String)
+        Assert.InRange(Formulario.Width, 895, 905)
+        Assert.InRange(Formulario.Height, 695, 705)
+        Assert.Equal(Color.FromArgb(255, &H10, &H20, &H30), Formulario.BackColor)
+        Assert.Equal(titulo, Buscar(Of Label)(Formulario, "lblTitulo").Text)
+    End Sub
+
+    ''' <summary>
+    ''' Types the keys of the on-screen keyboard, by their names, into the box that has the focus.
+    ''' </summary>
+    Protected Function Teclear(ByVal caja As String, ByVal ParamArray teclas() As String) As String
+        Dim destino As TextBox = Buscar(Of TextBox)(Formulario, caja)
+        Lanzar(destino, "GotFocus", EventArgs.Empty)
+        Assert.Equal(Color.FromArgb(255, 255, 255, 0), destino.BackColor)
+        For Each tecla As String In teclas
+            Pulsar(tecla)
+        Next
+        Return destino.Text
+    End Function
+
+    ''' <summary>
+    ''' The keys a box lets through when they are typed on it one after another.
+    ''' </summary>
+    Protected Function Escribir(ByVal caja As String, ByVal texto As String) As String
+        Dim destino As TextBox = Buscar(Of TextBox)(Formulario, caja)
+        For Each c As Char In texto
+            Dim e As New KeyPressEventArgs(c)
+            Lanzar(destino, "KeyPress", e)
+            If Not e.Handled AndAlso e.KeyChar <> ChrW(0) Then destino.AppendText(e.KeyChar)
+        Next
+        Return destino.Text
+    End Function
+End Class
