@@ -4,12 +4,10 @@
 ''' terminal's settings; and an open connection to it, as the till program hands it over.
 ''' </summary>
 Public MustInherit Class PruebaCaja
-    Implements IDisposable
+    Inherits PruebaFormulario
 
     Protected Const Terminal As String = "D1CPU1"
-    Protected ReadOnly Dialogos As New Dialogos()
     Protected ReadOnly ConexionCaja As Object
-    Protected Formulario As Form
 
     Protected Sub New()
         CrearCaja("Caja.accdb")
@@ -33,28 +31,9 @@ Public MustInherit Class PruebaCaja
         Next
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
-        If Formulario IsNot Nothing Then Formulario.Dispose()
-        Dialogos.Dispose()
+    Public Overrides Sub Dispose()
+        MyBase.Dispose()
         ConexionCaja.Close()
-    End Sub
-
-    Protected Function Mostrar(ByVal f As Form) As Form
-        Formulario = f
-        f.Show()
-        Return f
-    End Function
-
-    Protected Sub Pulsar(ByVal boton As String)
-        Buscar(Of Button)(Formulario, boton).PerformClick()
-    End Sub
-
-    Protected Function Teselas() As List(Of PanelTactilTicket.ObjetoPanel)
-        Return Todos(Formulario).OfType(Of PanelTactilTicket.ObjetoPanel).ToList()
-    End Function
-
-    Protected Sub Elegir(ByVal tesela As Integer)
-        Buscar(Of Button)(Teselas()(tesela), "cmdBoton").PerformClick()
     End Sub
 
     ''' <summary>

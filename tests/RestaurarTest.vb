@@ -6,13 +6,11 @@ Imports Ionic.Zip
 ''' schema 001 ships, in the folder of the tests.
 ''' </summary>
 Public Class RestaurarTest
-    Implements IDisposable
+    Inherits PruebaFormulario
 
     Private ReadOnly _bd As String = Application.ProductName & ".accdb"
     Private ReadOnly _anterior As String = Path.Combine(Carpeta, Application.ProductName & "_anterior.accdb")
     Private ReadOnly _zip As String = Path.Combine(Carpeta, "copia.zip")
-    Private ReadOnly _dialogos As New Dialogos()
-    Private _formulario As frm_Principal
 
     Public Sub New()
         For Each resto As String In {_anterior, _zip, Path.Combine(Carpeta, "bloqueo"), Path.Combine(Carpeta, "sub", "nota.txt")}
@@ -31,23 +29,8 @@ Public Class RestaurarTest
         Ejecutar(_bd, "INSERT INTO Dimensiones_Terminal VALUES (?, ?, ?)", "D1CPU1", 800, 600)
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
-        If _formulario IsNot Nothing Then _formulario.Dispose()
-        _dialogos.Dispose()
-    End Sub
-
-    Private Function Abrir() As frm_Principal
-        _formulario = New frm_Principal()
-        _formulario.Show()
-        Return _formulario
-    End Function
-
-    Private Sub Pulsar(ByVal boton As String)
-        Buscar(Of Button)(_formulario, boton).PerformClick()
-    End Sub
-
-    Private Function Teselas() As List(Of PanelTactilTicket.ObjetoPanel)
-        Return Todos(_formulario).OfType(Of PanelTactilTicket.ObjetoPanel).ToList()
+    Private Function Abrir() As Form
+        Return Mostrar(New frm_Principal())
     End Function
 
     Private Sub CrearZip(ByVal ParamArray entradas() As String)
@@ -65,21 +48,21 @@ Public Class RestaurarTest
     Private Sub Restaurar(ByVal clave As String, ByVal archivo As String)
         Abrir()
         Pulsar("cmdAceptar")
-        Buscar(Of TextBox)(_formulario, "txtClave").Text = clave
-        _dialogos.Archivo = archivo
+        Buscar(Of TextBox)(Formulario, "txtClave").Text = clave
+        Dialogos.Archivo = archivo
         Pulsar("cmdAceptar")
     End Sub
 
     <Fact>
     Public Sub AlAbrirMuestraLaInformacionConLosAjustesDelTerminal()
         Abrir()
-        Assert.True(Buscar(Of Panel)(_formulario, "frInfo").Visible)
-        Assert.False(Buscar(Of Panel)(_formulario, "frPidePassword").Visible)
-        Assert.Equal(800, _formulario.Width)
-        Assert.InRange(_formulario.Height, 599, 601)
-        Assert.Equal(Color.FromArgb(255, &H10, &H20, &H30), _formulario.BackColor)
-        Assert.Equal(Color.FromArgb(255, 255, 0, 0), Buscar(Of Label)(_formulario, "lblInfo").ForeColor)
-        Assert.Equal("Restaurar Copia de Seguridad", Buscar(Of Label)(_formulario, "lblTitulo").Text)
+        Assert.True(Buscar(Of Panel)(Formulario, "frInfo").Visible)
+        Assert.False(Buscar(Of Panel)(Formulario, "frPidePassword").Visible)
+        Assert.Equal(800, Formulario.Width)
+        Assert.InRange(Formulario.Height, 599, 601)
+        Assert.Equal(Color.FromArgb(255, &H10, &H20, &H30), Formulario.BackColor)
+        Assert.Equal(Color.FromArgb(255, 255, 0, 0), Buscar(Of Label)(Formulario, "lblInfo").ForeColor)
+        Assert.Equal("Restaurar Copia de Seguridad", Buscar(Of Label)(Formulario, "lblTitulo").Text)
         Assert.Equal({"Ana Pérez", "Luis Gómez", "Juan Sanz"}, Teselas().Select(Function(t) t.TextoLabel))
         Assert.Equal({Color.FromArgb(255, 255, 128, 0), Color.FromArgb(255, 0, 0, 255), Color.FromArgb(255, 0, 255, 0)}, Teselas().Select(Function(t) t.ColorBoton))
     End Sub
@@ -89,7 +72,7 @@ Public Class RestaurarTest
         Ejecutar(_bd, "INSERT INTO Traducciones VALUES ('frm_Principal', 'lblTitulo', ?)", "Restore backup")
         Ejecutar(_bd, "INSERT INTO opciones VALUES (?)", "Castellano")
         Assert.Equal("Restaurar Copia de Seguridad", Buscar(Of Label)(Abrir(), "lblTitulo").Text)
-        _formulario.Dispose()
+        Formulario.Dispose()
         Ejecutar(_bd, "UPDATE opciones SET idioma = ?", "English")
         Assert.Equal("Restore backup", Buscar(Of Label)(Abrir(), "lblTitulo").Text)
     End Sub
@@ -98,17 +81,17 @@ Public Class RestaurarTest
     Public Sub ElPrimerAceptarPideLaClaveYUnaTeselaEligeEmpleado()
         Abrir()
         Pulsar("cmdAceptar")
-        Assert.True(Buscar(Of Panel)(_formulario, "frPidePassword").Visible)
-        Assert.False(Buscar(Of Panel)(_formulario, "frInfo").Visible)
-        Buscar(Of Button)(Teselas()(1), "cmdBoton").PerformClick()
-        Assert.Equal("Luis Gómez", Buscar(Of Label)(_formulario, "lblNomUsuario").Text)
-        Buscar(Of TextBox)(_formulario, "txtClave").Text = "1234"
+        Assert.True(Buscar(Of Panel)(Formulario, "frPidePassword").Visible)
+        Assert.False(Buscar(Of Panel)(Formulario, "frInfo").Visible)
+        Elegir(1)
+        Assert.Equal("Luis Gómez", Buscar(Of Label)(Formulario, "lblNomUsuario").Text)
+        Buscar(Of TextBox)(Formulario, "txtClave").Text = "1234"
         Pulsar("cmdAceptar")
-        Assert.Empty(_dialogos.Mensajes)
-        _dialogos.Archivo = Nothing
-        Buscar(Of TextBox)(_formulario, "txtClave").Text = "22"
+        Assert.Empty(Dialogos.Mensajes)
+        Dialogos.Archivo = Nothing
+        Buscar(Of TextBox)(Formulario, "txtClave").Text = "22"
         Pulsar("cmdAceptar")
-        Assert.Single(_dialogos.Mensajes)
+        Assert.Single(Dialogos.Mensajes)
     End Sub
 
     <Fact>
@@ -120,16 +103,16 @@ Public Class RestaurarTest
         Assert.Equal(File.ReadAllBytes(Path.Combine(Carpeta, "Informes.accdb")), File.ReadAllBytes(Path.Combine(Carpeta, _bd)))
         Assert.True(File.Exists(Path.Combine(Carpeta, "sub", "nota.txt")))
         Assert.False(File.Exists(Path.Combine(Carpeta, "..", "fuera.txt")))
-        Assert.Equal({"La copia de seguridad ha sido restaurada con éxito. Necesita reiniciar el programa."}, _dialogos.Mensajes)
-        Assert.True(_formulario.IsDisposed)
+        Assert.Equal({"La copia de seguridad ha sido restaurada con éxito. Necesita reiniciar el programa."}, Dialogos.Mensajes)
+        Assert.True(Formulario.IsDisposed)
     End Sub
 
     <Fact>
     Public Sub SinArchivoElegidoNoRestaura()
         Restaurar("1234", Nothing)
         Assert.False(File.Exists(_anterior))
-        Assert.Equal({"La copia de seguridad no ha podido ser restaurada compruebe que el archivo seleccionado es correcto."}, _dialogos.Mensajes)
-        Assert.False(_formulario.IsDisposed)
+        Assert.Equal({"La copia de seguridad no ha podido ser restaurada compruebe que el archivo seleccionado es correcto."}, Dialogos.Mensajes)
+        Assert.False(Formulario.IsDisposed)
     End Sub
 
     <Fact>
@@ -137,9 +120,9 @@ Public Class RestaurarTest
         File.WriteAllText(Path.Combine(Carpeta, "bloqueo"), "")
         CrearZip("bloqueo/x.txt")
         Restaurar("1234", _zip)
-        Assert.Equal(2, _dialogos.Mensajes.Count)
-        Assert.StartsWith("4 Error al restaurar copia: ", _dialogos.Mensajes(0))
-        Assert.StartsWith("La copia de seguridad no ha podido", _dialogos.Mensajes(1))
+        Assert.Equal(2, Dialogos.Mensajes.Count)
+        Assert.StartsWith("4 Error al restaurar copia: ", Dialogos.Mensajes(0))
+        Assert.StartsWith("La copia de seguridad no ha podido", Dialogos.Mensajes(1))
     End Sub
 
     <Fact>
@@ -164,11 +147,11 @@ Public Class RestaurarTest
     <Fact>
     Public Sub CancelarCierraYMaximizarReescala()
         Abrir()
-        Dim hijo As Panel = Buscar(Of Panel)(_formulario, "frHijo")
+        Dim hijo As Panel = Buscar(Of Panel)(Formulario, "frHijo")
         Dim ancho As Integer = hijo.Width
-        _formulario.WindowState = FormWindowState.Maximized
-        Assert.Equal(ancho * _formulario.Width \ 800, hijo.Width, 2)
+        Formulario.WindowState = FormWindowState.Maximized
+        Assert.Equal(ancho * Formulario.Width \ 800, hijo.Width, 2)
         Pulsar("cmdCancelar")
-        Assert.True(_formulario.IsDisposed)
+        Assert.True(Formulario.IsDisposed)
     End Sub
 End Class
