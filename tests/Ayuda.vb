@@ -66,17 +66,6 @@ Public Module Ayuda
     End Sub
 
     ''' <summary>
-    ''' Lets the form's timers and pending events run for the given time.
-    ''' </summary>
-    Public Sub Esperar(ByVal milisegundos As Integer)
-        Dim fin As Date = Now.AddMilliseconds(milisegundos)
-        While Now < fin
-            Application.DoEvents()
-            Threading.Thread.Sleep(5)
-        End While
-    End Sub
-
-    ''' <summary>
     ''' Makes the SQLite database file ruta (under Carpeta) from one of the schemas the parts ship.
     ''' </summary>
     Public Sub CrearBD(ByVal ruta As String, ByVal esquema As String)

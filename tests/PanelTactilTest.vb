@@ -41,11 +41,22 @@ Public Class PanelTactilTest
         Dim vistas As New List(Of String) From {Pagina()}
         For i As Integer = 1 To veces
             Buscar(Of Button)(_panel, flecha).PerformClick()
-            Esperar(If(_panel.MovimientoActivado, 1500, 0))
+            EsperarDeslizamiento()
             vistas.Add(Pagina())
         Next
         Return String.Join(" | ", vistas)
     End Function
+
+    ''' <summary>
+    ''' Lets the slide's timers run until they stop.
+    ''' </summary>
+    Private Sub EsperarDeslizamiento()
+        Dim fin As Date = Now.AddSeconds(20)
+        While Now < fin AndAlso {"_tmrMovDerecha", "_tmrMovIzquierda"}.Any(Function(n) CType(GetType(PanelTactil).GetField(n, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(_panel), Timer).Enabled)
+            Application.DoEvents()
+            Threading.Thread.Sleep(5)
+        End While
+    End Sub
 
     <Fact>
     Public Sub LasFlechasPasanPaginasDandoLaVuelta()

@@ -68,6 +68,13 @@ Public Class RestaurarTest
     End Sub
 
     <Fact>
+    Public Sub SinInformesNoArranca()
+        File.Delete(Path.Combine(Carpeta, "Informes.accdb"))
+        Assert.ThrowsAny(Of Exception)(Function() New frm_Principal())
+        Assert.False(File.Exists(Path.Combine(Carpeta, "Informes.accdb")))
+    End Sub
+
+    <Fact>
     Public Sub OtroIdiomaTraduceElFormulario()
         Ejecutar(_bd, "INSERT INTO Traducciones VALUES ('frm_Principal', 'lblTitulo', ?)", "Restore backup")
         Ejecutar(_bd, "INSERT INTO opciones VALUES (?)", "Castellano")
