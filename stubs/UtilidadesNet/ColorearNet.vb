@@ -13,7 +13,9 @@ Namespace Global.UtilidadesNet
         ''' </summary>
         Public Sub New(ByVal conexion As OleDbConnection, ByVal disco As String, ByVal procesador As String, ByVal nombreFormulario As String)
             Dim tabla As New DataTable()
-            tabla.Load(conexion.Comando("SELECT * FROM Colores_Formulario WHERE terminal = ? AND formulario = ?", disco & procesador, nombreFormulario).ExecuteReader())
+            Using lector As IDataReader = conexion.Comando("SELECT * FROM Colores_Formulario WHERE terminal = ? AND formulario = ?", disco & procesador, nombreFormulario).ExecuteReader()
+                tabla.Load(lector)
+            End Using
             If tabla.Rows.Count > 0 Then _colores = tabla.Rows(0)
         End Sub
 

@@ -30,7 +30,9 @@ Namespace Global.UtilidadesNet
 
         Public Function ConsultaBD_DataTable(ByVal sql As String) As DataTable
             Dim tabla As New DataTable()
-            tabla.Load(_conexion.Comando(sql).ExecuteReader())
+            Using lector As IDataReader = _conexion.Comando(sql).ExecuteReader()
+                tabla.Load(lector)
+            End Using
             Return tabla
         End Function
 
