@@ -8,7 +8,7 @@ sudo=""
 $sudo apt-get update -qq
 $sudo env DEBIAN_FRONTEND=noninteractive apt-get install -y -qq --no-install-recommends \
     mono-runtime mono-devel libmono-system-windows-forms4.0-cil libmono-system-data4.0-cil \
-    libmono-sqlite4.0-cil libmono-system-xml-linq4.0-cil libgdiplus sqlite3 xvfb xauth >/dev/null
+    libmono-sqlite4.0-cil libmono-system-xml-linq4.0-cil libgdiplus fonts-dejavu-core sqlite3 xvfb xauth >/dev/null
 dotnet build Tactil.sln
 cd tests/bin/Debug/net48
 pantalla=()
