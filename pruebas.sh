@@ -1,6 +1,7 @@
 #!/usr/bin/env bash
-# Installs what a new machine lacks (Debian's Mono and its libraries, SQLite, Xvfb), builds every
-# project of Tactil.sln and runs all the tests, under Xvfb when there is no display.
+# Installs what a new machine lacks (Debian's Mono and its libraries, SQLite, Xvfb, the Spanish
+# locale), builds every project of Tactil.sln and runs all the tests, under Xvfb when there is no
+# display.
 set -euo pipefail
 cd "$(dirname "$0")"
 sudo=""
@@ -8,7 +9,9 @@ sudo=""
 $sudo apt-get update -qq
 $sudo env DEBIAN_FRONTEND=noninteractive apt-get install -y -qq --no-install-recommends \
     mono-runtime mono-devel libmono-system-windows-forms4.0-cil libmono-system-data4.0-cil \
-    libmono-sqlite4.0-cil libmono-system-xml-linq4.0-cil libgdiplus fonts-dejavu-core sqlite3 xvfb xauth >/dev/null
+    libmono-sqlite4.0-cil libmono-system-xml-linq4.0-cil libgdiplus fonts-dejavu-core sqlite3 xvfb xauth locales >/dev/null
+# The Spanish locale that the program and the tests run with (LANG=es_ES.UTF-8).
+locale -a | grep -qx es_ES.utf8 || $sudo localedef -c -i es_ES -f UTF-8 es_ES.UTF-8
 dotnet build Tactil.sln
 cd tests/bin/Debug/net48
 pantalla=()

@@ -75,6 +75,16 @@ Public Module Ayuda
         Ejecutar(ruta, File.ReadAllText(Path.Combine(Carpeta, "esquema", esquema)))
     End Sub
 
+    ''' <summary>
+    ''' A photo of 4x4 pixels, as the PNG file nombre in the folder subcarpeta under Carpeta.
+    ''' </summary>
+    Public Sub GuardarFoto(ByVal subcarpeta As String, ByVal nombre As String)
+        Directory.CreateDirectory(Path.Combine(Carpeta, subcarpeta))
+        Using foto As New Bitmap(4, 4)
+            foto.Save(Path.Combine(Carpeta, subcarpeta, nombre), Imaging.ImageFormat.Png)
+        End Using
+    End Sub
+
     Public Sub Ejecutar(ByVal ruta As String, ByVal sql As String, ByVal ParamArray valores() As Object)
         Using c As New SqliteConnection("Data Source=" & Path.Combine(Carpeta, ruta)), cmd As New SqliteCommand(sql, c)
             c.Open()

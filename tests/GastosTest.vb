@@ -11,6 +11,10 @@ Public Class GastosTest
         Return CType(Mostrar(New frmGastos(ConexionCaja, "D1", "CPU1", idioma)), frmGastos)
     End Function
 
+    Protected Overrides Sub AbrirEnEspañol()
+        Abrir("es")
+    End Sub
+
     Private Function GastosEnLaRejilla() As IEnumerable(Of String)
         Return Buscar(Of DataGridView)(Formulario, "grid_gastos").Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("codigo").Value))
     End Function

@@ -46,6 +46,36 @@ Public MustInherit Class PruebaCaja
         Assert.Equal(titulo, Buscar(Of Label)(Formulario, "lblTitulo").Text)
     End Sub
 
+    Protected MustOverride Sub AbrirEnEspañol()
+
+    ''' <summary>
+    ''' Ana's photo: frmGastos looks for the employee's in fotos, frmRetiradas for the user's in
+    ''' Imagenes.
+    ''' </summary>
+    <Fact>
+    Public Sub LaTeselaDeUnaPersonaConFotoLaMuestra()
+        GuardarFoto("fotos", "empleado.png")
+        GuardarFoto("Imagenes", "usuario.png")
+        Ejecutar("Caja.accdb", "UPDATE empleados SET imagen = ? WHERE codigo = 7", "empleado.png")
+        Ejecutar("Caja.accdb", "UPDATE Usuario SET Ruta_imagen = ? WHERE IDUsuario = 1", "usuario.png")
+        AbrirEnEspañol()
+        Assert.True(Teselas()(0).MostrarImagen)
+        Assert.Equal(New Size(4, 4), Teselas()(0).ImagenPictureBox.Size)
+    End Sub
+
+    ''' <summary>
+    ''' On a terminal smaller than the form, every label shown is still as high as its font, as
+    ''' Mono draws no line of a label that does not fit.
+    ''' </summary>
+    <Fact>
+    Public Sub EnUnTerminalPequeñoSeVenTodosLosTextos()
+        Ejecutar("Caja.accdb", "UPDATE Dimensiones_Terminal SET ancho = 800, alto = 600")
+        AbrirEnEspañol()
+        For Each etiqueta As Label In Todos(Formulario).OfType(Of Label).Where(Function(l) l.Visible)
+            Assert.True(etiqueta.Font.Height <= etiqueta.ClientSize.Height, etiqueta.Name & ": " & etiqueta.Text)
+        Next
+    End Sub
+
     ''' <summary>
     ''' Types the keys of the on-screen keyboard, by their names, into the box that has the focus.
     ''' </summary>

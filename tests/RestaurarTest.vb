@@ -68,6 +68,17 @@ Public Class RestaurarTest
     End Sub
 
     <Fact>
+    Public Sub LaTeselaDeUnEmpleadoConFotoLaMuestra()
+        GuardarFoto("fotos", "ana.png")
+        Ejecutar(_bd, "UPDATE empleados SET imagen = ? WHERE nombre = ?", "ana.png", "Ana")
+        Abrir()
+        Pulsar("cmdAceptar")
+        Assert.True(Teselas()(0).MostrarImagen)
+        Assert.Equal(New Size(4, 4), Teselas()(0).ImagenPictureBox.Size)
+        Assert.False(Teselas()(1).MostrarImagen)
+    End Sub
+
+    <Fact>
     Public Sub SinInformesNoArranca()
         File.Delete(Path.Combine(Carpeta, "Informes.accdb"))
         Assert.ThrowsAny(Of Exception)(Function() New frm_Principal())

@@ -7,6 +7,10 @@ Public Class RetiradasTest
         Return CType(Mostrar(New frmRetiradas(ConexionCaja, "D1", "CPU1", idioma)), frmRetiradas)
     End Function
 
+    Protected Overrides Sub AbrirEnEspañol()
+        Abrir("ESP")
+    End Sub
+
     <Fact>
     Public Sub InstanceAbreConLosAjustesYUnaTeselaPorUsuario()
         Dim retiradas As frmRetiradas = frmRetiradas.Instance(ConexionCaja, "D1", "CPU1", "ESP")
@@ -85,6 +89,18 @@ Public Class RetiradasTest
         Assert.Equal({"Retirada de Luis Gómez por importe de ", "cerstring96", "Retirada de Luis Gómez por importe de 100,5", "cerstring97", "Retirada de Luis Gómez por importe de 100,5"}, Dialogos.Mensajes)
         Assert.Equal(3L, Consultar("Caja.accdb", "SELECT COUNT(*) FROM Gastos_Retiradas"))
         Assert.False(Formulario.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub UnImporteConComaSeGuardaComoNumeroYCuentaEnteroEnElTotalDeHoy()
+        For Each importe As String In {"30,5", "130,5"}
+            Abrir("ESP")
+            Elegir(1)
+            Buscar(Of TextBox)(Formulario, "txt_importeretirada").Text = importe
+            Pulsar("cmd_Aceptar")
+            Assert.True(Formulario.IsDisposed)
+        Next
+        Assert.Equal(30.5, Consultar("Caja.accdb", "SELECT Importe FROM Gastos_Retiradas WHERE rowid = 4"))
     End Sub
 
     <Fact>

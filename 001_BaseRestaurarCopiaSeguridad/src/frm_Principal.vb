@@ -283,8 +283,8 @@ Public Class frm_Principal
 
             If Not IsDBNull(empleados.Item("imagen")) Then
                 If empleados.Item("imagen").ToString.Length > 0 Then
-                    If IO.File.Exists(Application.StartupPath & "\fotos\" & empleados.Item("imagen")) Then
-                        objPanel_Empleado.ImagenPictureBox() = Image.FromFile(Application.StartupPath & "\fotos\" & empleados.Item("imagen"))
+                    If IO.File.Exists(IO.Path.Combine(Application.StartupPath, "fotos", empleados.Item("imagen"))) Then
+                        objPanel_Empleado.ImagenPictureBox() = Image.FromFile(IO.Path.Combine(Application.StartupPath, "fotos", empleados.Item("imagen")))
                     End If
                 End If
             End If

@@ -63,8 +63,8 @@ Partial Public Class frmGastos
             ' under the startup folder; otherwise the button has no image.
             If Not IsDBNull(datostabla(My.Resources.CampoFoto)) Then
                 If datostabla(My.Resources.CampoFoto).ToString.Length > 0 Then
-                    If System.IO.File.Exists(Application.StartupPath & My.Resources.CarpetaFotos & datostabla(My.Resources.CampoFoto)) = True Then
-                        objPanel_Empleado.ImagenPictureBox = Image.FromFile(Application.StartupPath & My.Resources.CarpetaFotos & datostabla(My.Resources.CampoFoto))
+                    If System.IO.File.Exists(IO.Path.Combine(Application.StartupPath, My.Resources.CarpetaFotos, datostabla(My.Resources.CampoFoto))) = True Then
+                        objPanel_Empleado.ImagenPictureBox = Image.FromFile(IO.Path.Combine(Application.StartupPath, My.Resources.CarpetaFotos, datostabla(My.Resources.CampoFoto)))
                         objPanel_Empleado.MostrarImagen = True
                     End If
                 End If

@@ -206,8 +206,8 @@ Public Class frmRetiradas
             objPanel_Empleado = New ObjetoPanel
             If Not IsDBNull(drd.Item("Ruta_imagen")) Then
                 If drd.Item("Ruta_imagen").ToString.Length > 0 Then
-                    If IO.File.Exists(Application.StartupPath + "\Imagenes\" & drd.Item("Ruta_imagen")) Then
-                        objPanel_Empleado.ImagenPictureBox = Image.FromFile(Application.StartupPath + "\Imagenes\" & drd.Item("Ruta_imagen"))
+                    If IO.File.Exists(IO.Path.Combine(Application.StartupPath, "Imagenes", drd.Item("Ruta_imagen"))) Then
+                        objPanel_Empleado.ImagenPictureBox = Image.FromFile(IO.Path.Combine(Application.StartupPath, "Imagenes", drd.Item("Ruta_imagen")))
                         objPanel_Empleado.MostrarImagen = True
                     End If
                 End If

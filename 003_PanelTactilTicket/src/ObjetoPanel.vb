@@ -154,6 +154,7 @@ Public Class ObjetoPanel
         End Get
         Set(value As Image)
             picImagen.Image = value
+            picImagen.Visible = True
         End Set
     End Property
     Public Property MostrarImagen As Boolean

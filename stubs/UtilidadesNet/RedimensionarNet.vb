@@ -30,11 +30,36 @@ Namespace Global.UtilidadesNet
 
         ''' <summary>
         ''' Scales the form and every control in it by anchoNuevo / anchoViejo across and
-        ''' altoNuevo / altoViejo down.
+        ''' altoNuevo / altoViejo down; with ajustarFuentes, their fonts by the smaller of the two.
         ''' </summary>
         Public Sub CambiarTamaño(ByVal formulario As Form, ByVal anchoViejo As Double, ByVal altoViejo As Double, ByVal anchoNuevo As Double, ByVal altoNuevo As Double, Optional ByVal ajustarFuentes As Boolean = False)
             If anchoViejo <= 0 OrElse altoViejo <= 0 Then Return
+            ' The fonts are read before any is changed, so that one a control takes from its parent is
+            ' scaled once.
+            Dim fuentes As New Dictionary(Of Control, Font)
+            LeerFuentes(formulario, fuentes)
             formulario.Scale(New SizeF(CSng(anchoNuevo / anchoViejo), CSng(altoNuevo / altoViejo)))
+            If Not ajustarFuentes Then Return
+            Dim factor As Single = CSng(Math.Min(anchoNuevo / anchoViejo, altoNuevo / altoViejo))
+            ' A container that scales itself to a new font (AutoScaleMode.Font) would scale its
+            ' controls a second time, so that is off while the fonts change.
+            Dim modos As Dictionary(Of ContainerControl, AutoScaleMode) = fuentes.Keys.OfType(Of ContainerControl).ToDictionary(Function(c) c, Function(c) c.AutoScaleMode)
+            For Each contenedor As ContainerControl In modos.Keys
+                contenedor.AutoScaleMode = AutoScaleMode.None
+            Next
+            For Each par As KeyValuePair(Of Control, Font) In fuentes
+                par.Key.Font = New Font(par.Value.FontFamily, par.Value.Size * factor, par.Value.Style, par.Value.Unit)
+            Next
+            For Each par As KeyValuePair(Of ContainerControl, AutoScaleMode) In modos
+                par.Key.AutoScaleMode = par.Value
+            Next
+        End Sub
+
+        Private Shared Sub LeerFuentes(ByVal control As Control, ByVal fuentes As Dictionary(Of Control, Font))
+            fuentes(control) = control.Font
+            For Each hijo As Control In control.Controls
+                LeerFuentes(hijo, fuentes)
+            Next
         End Sub
     End Class
 

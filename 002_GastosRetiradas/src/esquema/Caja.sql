@@ -12,6 +12,10 @@ CREATE TABLE T_Conf_Objetos_Panel (IdPanel_Nombre_Objeto INTEGER, Nombre_Form_Ca
 CREATE TABLE Usuario (IDUsuario INTEGER PRIMARY KEY, Nom_Usuario TEXT NOT NULL DEFAULT '', Apel_Usuario TEXT NOT NULL DEFAULT '',
     Ruta_imagen TEXT, Boton TEXT, Color_asignado INTEGER, contrasena TEXT);
 CREATE TABLE Gastos_Retiradas (IDUsuario TEXT, Importe REAL, Fecha TEXT, Hora TEXT, Terminal TEXT);
+-- An amount written with the decimal comma ('30,5') is stored as the number 30.5, as Access does
+-- under Spanish settings.
+CREATE TRIGGER Importe_con_coma AFTER INSERT ON Gastos_Retiradas WHEN typeof(NEW.Importe) = 'text'
+BEGIN UPDATE Gastos_Retiradas SET Importe = CAST(REPLACE(Importe, ',', '.') AS REAL) WHERE rowid = NEW.rowid; END;
 -- The settings that UtilidadesNet reads, by terminal (disk and processor joined) and form.
 CREATE TABLE Colores_Formulario (terminal TEXT, formulario TEXT, fondo INTEGER, letra INTEGER, foco INTEGER,
     caja INTEGER, zoom1 INTEGER, zoom2 INTEGER, zoom3 INTEGER, zoom4 INTEGER);
