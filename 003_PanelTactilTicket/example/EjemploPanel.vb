@@ -23,7 +23,6 @@ Module EjemploPanel
                 Graphics.FromImage(imagen).FillEllipse(Brushes.Yellow, 0, 0, 39, 39)
                 tesela.ImagenPictureBox = imagen
                 tesela.ModoTamañoImagenPictureBox = PictureBoxSizeMode.Zoom
-                tesela.MostrarImagen = True
             End If
             AddHandler tesela.ClickBoton, Sub(sender As Object, contenedor As ObjetoPanel) Console.WriteLine("ClickBoton: Valor " & contenedor.Valor)
             teselas.Add(tesela)

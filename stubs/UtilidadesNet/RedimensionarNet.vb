@@ -34,12 +34,12 @@ Namespace Global.UtilidadesNet
         ''' </summary>
         Public Sub CambiarTamaño(ByVal formulario As Form, ByVal anchoViejo As Double, ByVal altoViejo As Double, ByVal anchoNuevo As Double, ByVal altoNuevo As Double, Optional ByVal ajustarFuentes As Boolean = False)
             If anchoViejo <= 0 OrElse altoViejo <= 0 Then Return
+            formulario.Scale(New SizeF(CSng(anchoNuevo / anchoViejo), CSng(altoNuevo / altoViejo)))
+            If Not ajustarFuentes Then Return
             ' The fonts are read before any is changed, so that one a control takes from its parent is
             ' scaled once.
             Dim fuentes As New Dictionary(Of Control, Font)
             LeerFuentes(formulario, fuentes)
-            formulario.Scale(New SizeF(CSng(anchoNuevo / anchoViejo), CSng(altoNuevo / altoViejo)))
-            If Not ajustarFuentes Then Return
             Dim factor As Single = CSng(Math.Min(anchoNuevo / anchoViejo, altoNuevo / altoViejo))
             ' A container that scales itself to a new font (AutoScaleMode.Font) would scale its
             ' controls a second time, so that is off while the fonts change.
