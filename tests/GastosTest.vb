@@ -81,6 +81,7 @@ Public Class GastosTest
         Buscar(Of TextBox)(Formulario, "txt_conceptogasto").Text = "Pan"
         Pulsar("cmd_Aceptar")
         Assert.Equal(2, Dialogos.Mensajes.Count)
+        Assert.Equal("Pan", Buscar(Of TextBox)(Formulario, "txt_conceptogasto").Text)
         Assert.Equal(7L, gastos.codEmpleadoSel)
         Assert.Equal({"1"}, GastosEnLaRejilla())
         Assert.Equal(DialogResult.None, gastos.DialogResult)

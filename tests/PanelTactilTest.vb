@@ -63,6 +63,9 @@ Public Class PanelTactilTest
         Mostrar(10)
         Assert.Equal("0,1,2,3 | 4,5,6,7 | 8,9 | 0,1,2,3", Paginas("cmd_Der", 3))
         Assert.Equal("0,1,2,3 | 8,9 | 4,5,6,7 | 0,1,2,3", Paginas("cmd_Izq", 3))
+        Paginas("cmd_Der", 1)
+        Mostrar(10)
+        Assert.Equal("0,1,2,3 | 4,5,6,7", Paginas("cmd_Der", 1))
     End Sub
 
     <Fact>
@@ -70,6 +73,15 @@ Public Class PanelTactilTest
         _panel.MovimientoActivado = True
         Mostrar(10)
         Assert.Equal("0,1,2,3 | 4,5,6,7 | 8,9", Paginas("cmd_Der", 2))
+        Assert.Equal("8,9 | 4,5,6,7", Paginas("cmd_Izq", 1))
+        ' The other arrow, tapped while the page is half-way in, is ignored.
+        Buscar(Of Button)(_panel, "cmd_Der").PerformClick()
+        Dim mitad As Date = Now.AddMilliseconds(100)
+        While Now < mitad
+            Application.DoEvents()
+        End While
+        Buscar(Of Button)(_panel, "cmd_Izq").PerformClick()
+        EsperarDeslizamiento()
         Assert.Equal("8,9 | 4,5,6,7", Paginas("cmd_Izq", 1))
     End Sub
 

@@ -126,40 +126,53 @@ Public Class RestaurarTest
     End Sub
 
     <Fact>
-    Public Sub SinArchivoElegidoNoRestaura()
+    Public Sub SinArchivoElegidoOSinZipNoRestaura()
         Restaurar("1234", Nothing)
-        Assert.False(File.Exists(_anterior))
-        Assert.Equal({"La copia de seguridad no ha podido ser restaurada compruebe que el archivo seleccionado es correcto."}, Dialogos.Mensajes)
         Assert.False(Formulario.IsDisposed)
+        Formulario.Dispose()
+        File.WriteAllText(_zip, "no es un zip")
+        Restaurar("1234", _zip)
+        Assert.False(File.Exists(_anterior))
+        Assert.True(File.Exists(Path.Combine(Carpeta, _bd)))
+        Assert.Equal(Enumerable.Repeat("La copia de seguridad no ha podido ser restaurada compruebe que el archivo seleccionado es correcto.", 2), Dialogos.Mensajes)
     End Sub
 
     <Fact>
-    Public Sub UnaEntradaQueNoSeExtraeDaSuErrorYElFallo()
+    Public Sub SiNoSeHaceLaCopiaAnteriorNoSeBorraLaBase()
+        Dim antes As Byte() = File.ReadAllBytes(Path.Combine(Carpeta, _bd))
+        ' A folder in the way of the copy, holding a file of the database's name, as Mono copies
+        ' into a folder.
+        Directory.CreateDirectory(_anterior)
+        File.WriteAllText(Path.Combine(_anterior, _bd), "")
+        Try
+            CrearZip("otro.txt")
+            Restaurar("1234", _zip)
+        Finally
+            Directory.Delete(_anterior, True)
+        End Try
+        Assert.StartsWith("2 Error al crear el archivo anterior: ", Dialogos.Mensajes(0))
+        Assert.Equal(antes, File.ReadAllBytes(Path.Combine(Carpeta, _bd)))
+    End Sub
+
+    <Fact>
+    Public Sub UnaEntradaQueNoSeExtraeDaSuErrorYElFalloYVuelveLaAnterior()
+        Dim antes As Byte() = File.ReadAllBytes(Path.Combine(Carpeta, _bd))
         File.WriteAllText(Path.Combine(Carpeta, "bloqueo"), "")
         CrearZip("bloqueo/x.txt")
         Restaurar("1234", _zip)
         Assert.Equal(2, Dialogos.Mensajes.Count)
         Assert.StartsWith("4 Error al restaurar copia: ", Dialogos.Mensajes(0))
         Assert.StartsWith("La copia de seguridad no ha podido", Dialogos.Mensajes(1))
+        Assert.Equal(antes, File.ReadAllBytes(Path.Combine(Carpeta, _bd)))
     End Sub
 
     <Fact>
-    Public Sub SinBaseEnLaCopiaSoloVuelveLaAnteriorSiHayLaDelServidor()
+    Public Sub SinBaseEnLaCopiaVuelveLaAnterior()
+        Dim antes As Byte() = File.ReadAllBytes(Path.Combine(Carpeta, _bd))
         CrearZip("otro.txt")
         Restaurar("1234", _zip)
-        Assert.False(File.Exists(Path.Combine(Carpeta, _bd)))
-        Dim servidor As String = Path.Combine(Carpeta, "solver", "servidornet", Application.ProductName & "Net", Application.ProductName & ".mdb")
-        Directory.CreateDirectory(Path.GetDirectoryName(servidor))
-        File.WriteAllText(servidor, "")
-        Try
-            CrearBD(_bd, "Programa.sql")
-            Ejecutar(_bd, "INSERT INTO Relaciones_Fijas VALUES ('Director', ?)", "")
-            Restaurar("", _zip)
-            Assert.True(File.Exists(Path.Combine(Carpeta, _bd)))
-            Assert.False(File.Exists(_anterior))
-        Finally
-            File.Delete(servidor)
-        End Try
+        Assert.Equal(antes, File.ReadAllBytes(Path.Combine(Carpeta, _bd)))
+        Assert.False(File.Exists(_anterior))
     End Sub
 
     <Fact>

@@ -82,11 +82,13 @@ Public Class RetiradasTest
         Abrir("ESP")
         Elegir(1)
         Pulsar("cmd_Aceptar")
+        Buscar(Of TextBox)(Formulario, "txt_importeretirada").Text = ","
+        Pulsar("cmd_Aceptar")
         Buscar(Of TextBox)(Formulario, "txt_importeretirada").Text = "100,5"
         Pulsar("cmd_Aceptar")
         Dialogos.Respuesta = 1
         Pulsar("cmd_Aceptar")
-        Assert.Equal({"Retirada de Luis Gómez por importe de ", "cerstring96", "Retirada de Luis Gómez por importe de 100,5", "cerstring97", "Retirada de Luis Gómez por importe de 100,5"}, Dialogos.Mensajes)
+        Assert.Equal({"Retirada de Luis Gómez por importe de ", "cerstring96", "Retirada de Luis Gómez por importe de ,", "cerstring96", "Retirada de Luis Gómez por importe de 100,5", "cerstring97", "Retirada de Luis Gómez por importe de 100,5"}, Dialogos.Mensajes)
         Assert.Equal(3L, Consultar("Caja.accdb", "SELECT COUNT(*) FROM Gastos_Retiradas"))
         Assert.False(Formulario.IsDisposed)
     End Sub
@@ -108,7 +110,7 @@ Public Class RetiradasTest
         Abrir("ESP")
         Elegir(0)
         Assert.Equal("MQ", Teclear("txtPW", "Button12", "Button11", "Button16", "Button9"))
-        Assert.Equal(",", Teclear("txt_importeretirada", "bt_ce"))
+        Assert.Equal("5,3", Teclear("txt_importeretirada", "Button23", "bt_ce", "Button33"))
         Buscar(Of TextBox)(Formulario, "txt_importeretirada").Text = ""
         Assert.Equal("12,5", Escribir("txt_importeretirada", "1a2,.5"))
     End Sub

@@ -135,8 +135,9 @@ Public Class frm_Principal
         Dim path As String = pathConexionBD
         Dim ubicacionaldesZIP As String = Application.StartupPath
 
-        ' A cancelled dialog returns "", so nothing is copied or deleted and the result is False.
-        If rutaZip.Length > 0 AndAlso File.Exists(rutaZip) Then
+        ' A cancelled dialog returns "", and a file that is not a ZIP archive cannot be read, so
+        ' nothing is copied or deleted and the result is False.
+        If rutaZip.Length > 0 AndAlso File.Exists(rutaZip) AndAlso ZipFile.IsZipFile(rutaZip) Then
 
             Try
                 ' File.Copy without overwrite throws if the target exists, so the previous
@@ -147,14 +148,14 @@ Public Class frm_Principal
             Catch ex3 As Exception
                 MsgBox("1 Error al eliminar el archivo anterior: " & ex3.ToString)
             End Try
-            ' A failure here is only shown; the restore goes on to delete the database even
-            ' without a fallback copy.
+            ' Without a fallback copy the restore stops before the database is deleted.
             Try
                 '#copiar ultima copia
                 File.Copy(pathConexionBD, ubicacionaldesZIP & "\" & tipo_programa & "_anterior.accdb")
 
             Catch e2 As Exception
                 MsgBox("2 Error al crear el archivo anterior: " & e2.ToString)
+                Return False
             End Try
 
             con.Close()
@@ -169,29 +170,30 @@ Public Class frm_Principal
                 MsgBox("3 Error al eliminar la base de datos anterior: " & eq.ToString)
             End Try
 
-            Dim comprimido As ZipFile = ZipFile.Read(rutaZip)
+            Using comprimido As ZipFile = ZipFile.Read(rutaZip)
 
-            For Each archivoscomprimidos As ZipEntry In comprimido
-                ' Entries that resolve outside the program folder are silently skipped and do not
-                ' make the restore fail.
-                If Not EntradaDentroDeCarpeta(ubicacionaldesZIP, archivoscomprimidos.FileName) Then
-                    Continue For
-                End If
-                Try
-                    ' The first entry that fails to extract aborts with False; by then the
-                    ' database file has already been deleted and only the "_anterior" copy
-                    ' remains.
-                    archivoscomprimidos.Extract(ubicacionaldesZIP, ExtractExistingFileAction.OverwriteSilently)
-                Catch ex As Exception
-                    MsgBox("4 Error al restaurar copia: " & ex.ToString)
-                    Return False
-                End Try
+                For Each archivoscomprimidos As ZipEntry In comprimido
+                    ' Entries that resolve outside the program folder are silently skipped and do
+                    ' not make the restore fail.
+                    If Not EntradaDentroDeCarpeta(ubicacionaldesZIP, archivoscomprimidos.FileName) Then
+                        Continue For
+                    End If
+                    Try
+                        ' The first entry that fails to extract aborts with False, after the
+                        ' "_anterior" copy is put back as the database.
+                        archivoscomprimidos.Extract(ubicacionaldesZIP, ExtractExistingFileAction.OverwriteSilently)
+                    Catch ex As Exception
+                        MsgBox("4 Error al restaurar copia: " & ex.ToString)
+                        File.Copy(ubicacionaldesZIP & "\" & tipo_programa & "_anterior.accdb", pathConexionBD, True)
+                        Return False
+                    End Try
 
-            Next
+                Next
+            End Using
 
-            ' The fallback is copied back only when the archive produced no "<product>.accdb" in
-            ' the program folder and the file from ObtenerRutaBDAnterior exists.
-            If Not File.Exists(ubicacionaldesZIP & "\" & tipo_programa & ".accdb") And File.Exists(ObtenerRutaBDAnterior()) Then
+            ' The fallback is copied back when the archive produced no "<product>.accdb" in the
+            ' program folder.
+            If Not File.Exists(ubicacionaldesZIP & "\" & tipo_programa & ".accdb") And File.Exists(ubicacionaldesZIP & "\" & tipo_programa & "_anterior.accdb") Then
                 File.Copy(ubicacionaldesZIP & "\" & tipo_programa & "_anterior.accdb", pathConexionBD)
                 File.Delete(ubicacionaldesZIP & "\" & tipo_programa & "_anterior.accdb")
             End If
@@ -515,6 +517,7 @@ Public Class frm_Principal
         If rs.Read Then
             idioma = IIf(IsDBNull(rs.Item("idioma")) = True, "Castellano", rs.Item("idioma"))
         End If
+        rs.Close()
         ' A NULL language or no options row keeps "Castellano", and in that case no translation
         ' runs.
         If idioma <> "Castellano" Then

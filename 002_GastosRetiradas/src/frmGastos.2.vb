@@ -58,9 +58,10 @@ Partial Public Class frmGastos
         Idioma = "es"
         Dim ds As System.Data.DataTableReader = ObjConexion.ConsultaBD_DataTableReader("select value from sys.configurations where name = 'default full-text language'")
         If ds.Read Then
-            ' A null value falls back to "es". If there is no row, Idioma keeps "es". It must be
-            ' set before lanzarPrincipal, because TraduceIdioma reads it.
-            Idioma = CStr(IIf(IsDBNull(ds("value")), "es", ds("value")))
+            ' A null value falls back to "es"; a language id gives its two-letter code, so 3082
+            ' gives "es". If there is no row, Idioma keeps "es". It must be set before
+            ' lanzarPrincipal, because TraduceIdioma reads it.
+            Idioma = If(IsDBNull(ds("value")), "es", New Globalization.CultureInfo(CInt(ds("value"))).TwoLetterISOLanguageName)
         End If
         lanzarPrincipal()
         ' This runs after lanzarPrincipal, so sizing, colouring and translation never see
@@ -116,11 +117,12 @@ Partial Public Class frmGastos
                 If nombre.Length > 0 Then
                     Dim acceso As String
                     acceso = "provider=microsoft.ace.oledb.12.0;data source=" & nombre
-                    laConexion = New System.Data.OleDb.OleDbConnection(acceso)
+                    Dim conexionElegida As New System.Data.OleDb.OleDbConnection(acceso)
                     Try
-                        laConexion.Open()
+                        conexionElegida.Open()
+                        laConexion = conexionElegida
                     Catch ex As Exception
-
+                        MessageBox.Show("Error de acceso a la Base de Datos." + ex.Message)
                     End Try
 
                 End If

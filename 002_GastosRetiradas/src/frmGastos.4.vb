@@ -166,6 +166,7 @@ Partial Public Class frmGastos
 
         End If
         cargargastos()
+        If Not resultado Then Return resultado
         txt_conceptogasto.Text = ""
         txt_importegasto.Text = ""
         txt_conceptogasto.Focus()

@@ -288,7 +288,7 @@ Public Class frmRetiradas
     Private contadorMsgPW As Integer = 0
     Private Function GuardarRetirada() As Boolean
         GuardarRetirada = False
-        If txt_importeretirada.Text = "" Then
+        If Not IsNumeric(txt_importeretirada.Text) Then
             Dim result = MsgBox("cerstring96")
             txt_importeretirada.Focus()
             Exit Function
@@ -436,7 +436,7 @@ Public Class frmRetiradas
         txtActivo.SelectionStart = txtActivo.Text.Length
         Dim boton As Button = tecla
         Dim codAsc As Integer
-        If boton.Tag.Length > 1 Then
+        If boton.Tag.Length > 1 And Not Char.IsDigit(boton.Tag, 0) Then
             If boton.Tag = "spce" Then
                 codAsc = 8
             ElseIf boton.Tag = "ce" Then

@@ -296,6 +296,8 @@ Public Class PanelTactil
         'Esta función contiene las filas que se mostrarán inicialmente
 
         Me.Visible = False
+        ' Paging may have left another panel on screen; Panel_2 takes its place again.
+        AlinearPanelesInternos()
 
         Dim NumElems As Long = lista.Count
         Dim i As Long = 0
@@ -571,6 +573,9 @@ Public Class PanelTactil
     ''' </summary>
     Private Sub DesplazarPanelesDer()
 
+        ' A tap while a slide still runs is ignored, as the slide has not yet moved the indices.
+        If tmrMovDerecha.Enabled Or tmrMovIzquierda.Enabled Then Return
+
         If _NumFilas > 2 Then
             'Más de 2 filas
 
@@ -663,6 +668,8 @@ Public Class PanelTactil
     End Sub
 
     Private Sub DesplazarPanelesIzq()
+
+        If tmrMovDerecha.Enabled Or tmrMovIzquierda.Enabled Then Return
 
         ' Mirror of DesplazarPanelesDer: the incoming panel starts just past the left edge and the
         ' left timer slides it in.
