@@ -117,13 +117,10 @@ Partial Public Class frmGastos
                 If nombre.Length > 0 Then
                     Dim acceso As String
                     acceso = "provider=microsoft.ace.oledb.12.0;data source=" & nombre
+                    ' A file that does not open goes to the message below and keeps laConexion.
                     Dim conexionElegida As New System.Data.OleDb.OleDbConnection(acceso)
-                    Try
-                        conexionElegida.Open()
-                        laConexion = conexionElegida
-                    Catch ex As Exception
-                        MessageBox.Show("Error de acceso a la Base de Datos." + ex.Message)
-                    End Try
+                    conexionElegida.Open()
+                    laConexion = conexionElegida
 
                 End If
             Catch ex As Exception
