@@ -111,10 +111,10 @@ Partial Public Class frmGastos
                 ISMODIFICARGASTO = True
                 codigo = grid_gastos.Rows(fila).Cells(CadenasMultiIdioma.Msg_2526).Value.ToString
                 codigogasto = CInt(codigo)
-                Dim q15936 As String
+                Dim consulta As String
                 Dim datos As DataTableReader
-                q15936 = CadenasMultiIdioma.Msg_2504 & codigogasto & CadenasMultiIdioma.Msg_2507 & codEmpleadoSel & CadenasMultiIdioma.Msg_2508
-                datos = ObjConexion.ConsultaBD_DataTableReader(q15936)
+                consulta = CadenasMultiIdioma.Msg_2504 & codigogasto & CadenasMultiIdioma.Msg_2507 & codEmpleadoSel & CadenasMultiIdioma.Msg_2508
+                datos = ObjConexion.ConsultaBD_DataTableReader(consulta)
                 If datos.Read Then
                     txt_conceptogasto.Text = IIf(IsDBNull(datos.Item(CadenasMultiIdioma.Msg_2513)), "", datos.Item(CadenasMultiIdioma.Msg_2513))
                     txt_importegasto.Text = IIf(IsDBNull(datos.Item(CadenasMultiIdioma.Msg_2509)), CadenasMultiIdioma.Msg_2102, datos.Item(CadenasMultiIdioma.Msg_2509))
@@ -126,7 +126,7 @@ Partial Public Class frmGastos
     End Sub
     Private Function alta_gastos() As Boolean
         Dim resultado As Boolean = False
-        Dim q15936 As String = ""
+        Dim consulta As String = ""
         If Not ISMODIFICARGASTO Then
 
 
@@ -139,15 +139,15 @@ Partial Public Class frmGastos
                 Dim today As String = DateTime.Now.ToShortDateString()
                 Dim itime As String = DateAndTime.Now.ToShortTimeString()
 
-                q15936 = CadenasMultiIdioma.Msg_2514 & (obtenerCodigo) & CadenasMultiIdioma.Msg_2516
-                q15936 = q15936 & CadenasMultiIdioma.Msg_2528 & lblNomEmpleado.Tag & CadenasMultiIdioma.Msg_2516
-                q15936 = q15936 & CadenasMultiIdioma.Msg_2523 & txt_importegasto.Text.Replace("'", "''") & CadenasMultiIdioma.Msg_2516
-                q15936 = q15936 & CadenasMultiIdioma.Msg_2535 & txt_conceptogasto.Text.Replace("'", "''") & CadenasMultiIdioma.Msg_2516
-                q15936 = q15936 & CadenasMultiIdioma.Msg_2602 & today & CadenasMultiIdioma.Msg_2516
-                q15936 = q15936 & CadenasMultiIdioma.Msg_2603 & itime & CadenasMultiIdioma.Msg_2516
-                q15936 = q15936 & CadenasMultiIdioma.Msg_2604 & codEmpleadoSel & CadenasMultiIdioma.Msg_2516
-                q15936 = q15936 & CadenasMultiIdioma.Msg_2605
-                ObjConexion.Insert_BD_Local(CadenasMultiIdioma.Msg_2502, q15936, "", False, "")
+                consulta = CadenasMultiIdioma.Msg_2514 & (obtenerCodigo) & CadenasMultiIdioma.Msg_2516
+                consulta = consulta & CadenasMultiIdioma.Msg_2528 & lblNomEmpleado.Tag & CadenasMultiIdioma.Msg_2516
+                consulta = consulta & CadenasMultiIdioma.Msg_2523 & txt_importegasto.Text.Replace("'", "''") & CadenasMultiIdioma.Msg_2516
+                consulta = consulta & CadenasMultiIdioma.Msg_2535 & txt_conceptogasto.Text.Replace("'", "''") & CadenasMultiIdioma.Msg_2516
+                consulta = consulta & CadenasMultiIdioma.Msg_2602 & today & CadenasMultiIdioma.Msg_2516
+                consulta = consulta & CadenasMultiIdioma.Msg_2603 & itime & CadenasMultiIdioma.Msg_2516
+                consulta = consulta & CadenasMultiIdioma.Msg_2604 & codEmpleadoSel & CadenasMultiIdioma.Msg_2516
+                consulta = consulta & CadenasMultiIdioma.Msg_2605
+                ObjConexion.Insert_BD_Local(CadenasMultiIdioma.Msg_2502, consulta, "", False, "")
                 resultado = True
             End If
         Else
@@ -157,10 +157,10 @@ Partial Public Class frmGastos
                 MsgBox(CadenasMultiIdioma.Msg_2517)
 
             Else
-                q15936 = q15936 & CadenasMultiIdioma.Msg_2523 & txt_importegasto.Text.Replace("'", "''") & CadenasMultiIdioma.Msg_2516
-                q15936 = q15936 & CadenasMultiIdioma.Msg_2535 & txt_conceptogasto.Text.Replace("'", "''") & CadenasMultiIdioma.Msg_2516
-                q15936 = q15936 & CadenasMultiIdioma.Msg_2604 & codEmpleadoSel & CadenasMultiIdioma.Msg_2516
-                ObjConexion.Update_BD_Local(CadenasMultiIdioma.Msg_2501, q15936, "", False, CadenasMultiIdioma.Msg_2533 & codigogasto & CadenasMultiIdioma.Msg_2514, False, "", "", "", -1L)
+                consulta = consulta & CadenasMultiIdioma.Msg_2523 & txt_importegasto.Text.Replace("'", "''") & CadenasMultiIdioma.Msg_2516
+                consulta = consulta & CadenasMultiIdioma.Msg_2535 & txt_conceptogasto.Text.Replace("'", "''") & CadenasMultiIdioma.Msg_2516
+                consulta = consulta & CadenasMultiIdioma.Msg_2604 & codEmpleadoSel & CadenasMultiIdioma.Msg_2516
+                ObjConexion.Update_BD_Local(CadenasMultiIdioma.Msg_2501, consulta, "", False, CadenasMultiIdioma.Msg_2533 & codigogasto & CadenasMultiIdioma.Msg_2514, False, "", "", "", -1L)
                 resultado = True
             End If
 
@@ -175,11 +175,11 @@ Partial Public Class frmGastos
     End Function
     Public Function obtenerCodigo() As Long
         Dim codigo As Integer
-        Dim q15936 As String
+        Dim consulta As String
         Dim datos As DataTableReader
         codigo = 1
-        q15936 = CadenasMultiIdioma.Msg_2514
-        datos = ObjConexion.ConsultaBD_DataTableReader(q15936)
+        consulta = CadenasMultiIdioma.Msg_2514
+        datos = ObjConexion.ConsultaBD_DataTableReader(consulta)
         If datos.Read Then
             If Not IsDBNull(datos.Item(CadenasMultiIdioma.Msg_2595)) Then
                 codigo = datos.Item(CadenasMultiIdioma.Msg_2595) + 1
