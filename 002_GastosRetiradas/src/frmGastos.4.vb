@@ -283,7 +283,7 @@ Partial Public Class frmGastos
         e.KeyChar = objComprobacionesNet.textoNumerico(e.KeyChar, sender, txtFoco_salirsi)
     End Sub
 
-    Private Sub frmMain_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+    Private Sub frmGastos_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         txt_conceptogasto.Focus()
     End Sub
     Private Sub txt_conceptogasto_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txt_conceptogasto.KeyPress

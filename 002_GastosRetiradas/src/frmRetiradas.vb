@@ -153,12 +153,12 @@ Public Class frmRetiradas
         End If
         conexPStock.Close()
     End Sub
-    Private Sub frmMuestraBasculas_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ResizeBegin
+    Private Sub frmRetiradas_ResizeBegin(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ResizeBegin
         _Ancho = Me.Width
         _Alto = Me.Height
     End Sub
 
-    Private Sub frmMuestraBasculas_Resize_End(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ResizeEnd
+    Private Sub frmRetiradas_ResizeEnd(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ResizeEnd
         Dim AnchoAct As Double = Me.Width
         Dim AltoAct As Double = Me.Height
         Me.Width = _Ancho
@@ -168,9 +168,9 @@ Public Class frmRetiradas
         _Alto = Me.Height
     End Sub
 
-    Private Sub MostrarCarta_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub frmRetiradas_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
     End Sub
-    Private Sub frmPrincipalCeliaca_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub frmRetiradas_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         conOptimizada = New ConexionNet(_conexGastRetir)
         CogerObjetoPanel_paraBotonAux_SiBotonAux()
         CogerObjetoPanel_paraEmpleado_SiEmpleadosPantalla()
@@ -217,7 +217,7 @@ Public Class frmRetiradas
                 objPanel_Empleado.ColorBoton = Color.FromArgb(255, Color.FromArgb(CInt(drd.Item("Color_asignado"))))
             Else
                 factorOp = contador Mod 4
-                objPanel_Empleado.ColorBoton = ObtenerColorEmpleado2(factorOp)
+                objPanel_Empleado.ColorBoton = ObtenerColorEmpleado(factorOp)
             End If
 
             objPanel_Empleado.AlineacionTextoLabel = ContentAlignment.MiddleCenter
@@ -238,16 +238,16 @@ Public Class frmRetiradas
         panelEmpleados.MostrarLista(listaObjetoPanel)
     End Sub
 
-    Private Function ObtenerColorEmpleado2(ByVal idZoom As Object) As Color
+    Private Function ObtenerColorEmpleado(ByVal idZoom As Object) As Color
         Select Case idZoom
             Case 0
-                ObtenerColorEmpleado2 = _colorear.ObtenercolorZoom4
+                ObtenerColorEmpleado = _colorear.ObtenercolorZoom4
             Case 1
-                ObtenerColorEmpleado2 = _colorear.ObtenercolorZoom3
+                ObtenerColorEmpleado = _colorear.ObtenercolorZoom3
             Case 2
-                ObtenerColorEmpleado2 = _colorear.ObtenercolorZoom2
+                ObtenerColorEmpleado = _colorear.ObtenercolorZoom2
             Case 3
-                ObtenerColorEmpleado2 = _colorear.ObtenercolorZoom1
+                ObtenerColorEmpleado = _colorear.ObtenercolorZoom1
             Case Else
         End Select
     End Function
@@ -489,7 +489,7 @@ Public Class frmRetiradas
         End If
     End Sub
     Dim totalGastosDeEmpleado As Double = 0
-    Private Sub Me_Load(sender As Object, e As EventArgs) Handles Me.Activated
+    Private Sub frmRetiradas_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         txt_importeretirada.Focus()
     End Sub
 
