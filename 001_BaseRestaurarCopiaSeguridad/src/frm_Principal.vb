@@ -255,8 +255,8 @@ Public Class frm_Principal
         openFileDialog1.FilterIndex = 2
         openFileDialog1.RestoreDirectory = True
 
-        Dim resultadoColorDlg As DialogResult = openFileDialog1.ShowDialog()
-        If resultadoColorDlg = System.Windows.Forms.DialogResult.OK Then
+        Dim resultadoDlg As DialogResult = openFileDialog1.ShowDialog()
+        If resultadoDlg = System.Windows.Forms.DialogResult.OK Then
             Try
                 strRutaBD = openFileDialog1.FileName
                 If strRutaBD.Length > 0 Then
@@ -494,16 +494,16 @@ Public Class frm_Principal
     End Sub
 
     Private Sub frm_Principal_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
-        Dim var, var2 As Double
+        Dim anc, alt As Double
         ' Only maximising is handled here; ordinary drags are handled by ResizeBegin and
         ' ResizeEnd.
         If Me.WindowState = FormWindowState.Maximized Then
-            var = Me.Width
-            var2 = Me.Height
+            anc = Me.Width
+            alt = Me.Height
             Me.Width = anchoOrigen
             Me.Height = altoOrigen
 
-            tam.CambiarTamaño(Me, anchoOrigen, altoOrigen, var, var2)
+            tam.CambiarTamaño(Me, anchoOrigen, altoOrigen, anc, alt)
             anchoOrigen = Me.Width
             altoOrigen = Me.Height
         End If
