@@ -323,8 +323,7 @@ Public Class frm_Principal
     End Sub
 
     Private Sub objPanel_Empleado_ClickBoton(ByVal sender As Object, ByVal contenedor As ObjetoPanel) Handles objPanel_Empleado.ClickBoton
-        Dim objPanel = New ObjetoPanel
-        objPanel = contenedor
+        Dim objPanel = contenedor
         Dim empleado = CType(objPanel.Valor, Empleado)
         lblNomUsuario.Text = empleado.nombre & " " & empleado.apellidos
         lblNomUsuario.Tag = empleado.codigo

@@ -124,8 +124,7 @@ Partial Public Class frmGastos
 
                 End If
             Catch ex As Exception
-                Dim MessageBoxResultado As System.Windows.Forms.DialogResult
-                MessageBoxResultado = MessageBox.Show("Error de acceso a la Base de Datos." + ex.Message)
+                MessageBox.Show("Error de acceso a la Base de Datos." + ex.Message)
             End Try
 
         Else

@@ -17,10 +17,8 @@ Partial Public Class frmGastos
     Dim cod_empleado As String
 
     Private Sub cmd_Aceptar_Click(sender As System.Object, e As System.EventArgs) Handles cmd_Aceptar.Click
-        Dim mensaje_confirmar As MsgBoxResult
-
         If (lblNomEmpleado.Tag Is Nothing) OrElse (lblNomEmpleado.Tag = "") Then
-            mensaje_confirmar = MsgBox(CadenasMultiIdioma.Msg_2524, MsgBoxStyle.Information, CadenasMultiIdioma.Msg_2520)
+            MsgBox(CadenasMultiIdioma.Msg_2524, MsgBoxStyle.Information, CadenasMultiIdioma.Msg_2520)
         Else
             If (txtPW.Tag = txtPW.Text) Then
                 nomEmpleado = lblNomEmpleado.Text
@@ -31,7 +29,7 @@ Partial Public Class frmGastos
                 End If
             Else
                 If veces_error < 3 Then
-                    mensaje_confirmar = MsgBox(CadenasMultiIdioma.Msg_2531, MsgBoxStyle.Information, CadenasMultiIdioma.Msg_2528)
+                    MsgBox(CadenasMultiIdioma.Msg_2531, MsgBoxStyle.Information, CadenasMultiIdioma.Msg_2528)
                     veces_error = veces_error + 1
                 Else
                     Me.DialogResult = DialogResult.Cancel
@@ -43,8 +41,7 @@ Partial Public Class frmGastos
     End Sub
 
     Private Sub cuando_seleccionamos_terminal_sobre_el_panel(datos As Object, sender As Object)
-        Dim ObjetoPanelSeleccionado As New PanelTactil2017.ObjetoPanel
-        ObjetoPanelSeleccionado = CType(sender, PanelTactil2017.ObjetoPanel)
+        Dim ObjetoPanelSeleccionado As PanelTactil2017.ObjetoPanel = CType(sender, PanelTactil2017.ObjetoPanel)
         Dim empleado_sel As GastosRetiradas.frmGastos.empleado = ObjetoPanelSeleccionado.Valor
 
         lblNomEmpleado.Text = CadenasMultiIdioma.Msg_2557 & empleado_sel.nombre & CadenasMultiIdioma.Msg_2514 & empleado_sel.apellido1

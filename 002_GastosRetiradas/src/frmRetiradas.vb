@@ -117,7 +117,7 @@ Public Class frmRetiradas
                 End If
 
             Catch ex As Exception
-                Dim oo = MessageBox.Show("Error : " & ex.Message)
+                MessageBox.Show("Error : " & ex.Message)
             End Try
         Else
 
@@ -275,7 +275,7 @@ Public Class frmRetiradas
                 End If
             Else
                 If contadorMsgPW < 3 Then
-                    Dim result = MsgBox("Contraseña incorrecta", MsgBoxStyle.Information, "Error")
+                    MsgBox("Contraseña incorrecta", MsgBoxStyle.Information, "Error")
                     contadorMsgPW = contadorMsgPW + 1
                 Else
                     Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
@@ -289,7 +289,7 @@ Public Class frmRetiradas
     Private Function GuardarRetirada() As Boolean
         GuardarRetirada = False
         If Not IsNumeric(txt_importeretirada.Text) Then
-            Dim result = MsgBox("cerstring96")
+            MsgBox("cerstring96")
             txt_importeretirada.Focus()
             Exit Function
         Else
@@ -305,7 +305,7 @@ Public Class frmRetiradas
                 GuardarRetirada = True
 
             Else
-                Dim result = MsgBox("cerstring97")
+                MsgBox("cerstring97")
                 txt_importeretirada.Focus()
                 Exit Function
             End If
@@ -330,8 +330,7 @@ Public Class frmRetiradas
 
     Private Sub CalcClickBoton_Panel_Empleado(ByVal sender As Object, ByVal value As Object)
 
-        Dim objpanel As New ObjetoPanel
-        objpanel = value
+        Dim objpanel As ObjetoPanel = value
         Dim elEmpleado As infEmpleado
         elEmpleado = objpanel.Valor
         lblNomEmpleado.Text = elEmpleado.Nom_Usuario & " " & elEmpleado.Apel_Usuario
@@ -470,19 +469,19 @@ Public Class frmRetiradas
     End Sub
     Private Sub txt_importeretirada_Keypress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txt_importeretirada.KeyPress
 
-        If e.KeyChar = CStr(".") Then e.KeyChar = ","c
+        If e.KeyChar = "." Then e.KeyChar = ","c
 
         If Char.IsDigit(e.KeyChar) Then
             e.Handled = False
         ElseIf Char.IsControl(e.KeyChar) Then
             e.Handled = False
-        ElseIf e.KeyChar = CStr(",") _
+        ElseIf e.KeyChar = "," _
             And Not txt_importeretirada.Text.IndexOf(",") Then
             e.Handled = True
-        ElseIf e.KeyChar = CStr(".") _
+        ElseIf e.KeyChar = "." _
             And Not txt_importeretirada.Text.IndexOf(",") Then
             e.Handled = True
-        ElseIf e.KeyChar = CStr(",") Or e.KeyChar = CStr(".") Then
+        ElseIf e.KeyChar = "," Or e.KeyChar = "." Then
             e.Handled = False
         Else
             e.Handled = True

@@ -471,7 +471,7 @@ Public Class PanelTactil
             Dim ResResto As Integer
             ' Going back from the first page wraps to the start of the last page, by the same rule
             ' as in MostrarLista: 10 items at 4 per page give 8.
-            Dim MayorParte As Long = CLng(_listaOriginalMostrada.Count)
+            Dim MayorParte As Long = _listaOriginalMostrada.Count
             ResResto = MayorParte Mod _TotalElemsPanelInterno
 
             If ResResto > 0 Then
